@@ -266,7 +266,7 @@ newfighter:         Do
 	''' using the tier bounds from that league's league.info. ".txt" is appended to WtClass when
 	''' missing.
 	''' </summary>
-	Public Sub CreateNewFighter(ByVal WtClass As String, ByVal Tier As NHBFightViewer.TierLevel)
+	Public Sub CreateNewFighter(ByVal WtClass As String, ByVal Tier As Globals.TierLevel)
 		Dim strWtClassPath As String = gAppSettings.FighterDirPath & WtClass
 		If Not strWtClassPath.EndsWith(".txt") Then strWtClassPath &= ".txt"
 		Dim sr As New System.IO.StreamReader(strWtClassPath)

@@ -279,6 +279,34 @@ Public Class frmEvent
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Writes the card for the simulator on its own thread while the progress window shows the
+    ''' steps; the results can then be processed.
+    ''' </summary>
+    Private Sub cmdCreateCardFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            seEvent = New SimEvent(cboEvent.Text.Trim, Convert.ToInt32(txtEventNumber.Text), txtTitle.Text.Trim, malCard)
+            tSim = New Threading.Thread(AddressOf seEvent.CreateCardFiles)
+            tSim.IsBackground = True
+            frmNewProgress.Show(Me)
+            tSim.Start()
+            cmdProcessResults.Enabled = True
+        Catch oEx As Exception
+            MessageBox.Show(oEx.Message)
+        End Try
+    End Sub
+
+    Private Sub cmdProcessResults_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            tSim = New Threading.Thread(AddressOf seEvent.ProcessTheResultsFiles)
+            tSim.IsBackground = True
+            frmNewProgress.Show(Me)
+            tSim.Start()
+        Catch oEx As Exception
+            MessageBox.Show(oEx.Message)
+        End Try
+    End Sub
+
     Private Sub cmnuCardClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuCardClear.Click
         'Clears both the card lstBox and malCard
         lstCard.Items.Clear()

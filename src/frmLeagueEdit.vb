@@ -283,6 +283,17 @@ Partial Public Class frmLeagueEdit
         Me.mintStatTier(1) = intMin
         Me.mintStatTier(2) = intMax
     End Sub
+    ''' <summary>
+    ''' The league is built on its own thread; its events report to the progress window shown over
+    ''' this dialog.
+    ''' </summary>
+    Private Sub CreateLeague(ByVal nls As NewLeagueSpecs)
+        clCreator = New CreateNewLeague(nls)
+        tCreationThread = New Threading.Thread(AddressOf clCreator.CreateLeague)
+        tCreationThread.IsBackground = True
+        Me.frmNewProgress.Show(Me)
+        tCreationThread.Start()
+    End Sub
     Private Sub DisplayHelp(ByVal Msg As String)
         System.Windows.Forms.MessageBox.Show(Msg, "Topic Help", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub

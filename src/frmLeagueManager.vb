@@ -378,11 +378,22 @@ Public Class frmLeagueManager
         End If
     End Sub
 
+    ''' <summary>
+    ''' The tree or list that last had the focus. Under Mono a click on the toolbar takes the focus,
+    ''' so the toolbar hands it back before New and Delete read ActiveControl.
+    ''' </summary>
+    Private mctlLastFocused As Control
+
+    Private Sub me_FocusTargets_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles trvLeagues.Enter, trvFighterMgmt.Enter, lvMain.Enter
+        mctlLastFocused = CType(sender, Control)
+    End Sub
+
     Private Sub tbTool_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbTool.ButtonClick
         Dim f As frmTeams
         Dim fmainOptions As frmOptions
 
         Try
+            If Me.ActiveControl Is tbTool Then Me.ActiveControl = mctlLastFocused
             Cursor = Cursors.WaitCursor
             ' Buttons are matched by index, so reordering them in the designer keeps this working.
             Select Case tbTool.Buttons.IndexOf(e.Button)
