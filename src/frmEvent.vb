@@ -1344,7 +1344,6 @@ Public Class frmEvent
             Dim strFileOut As New System.IO.StreamWriter(gAppSettings.DataDirPath & "REVIEW.txt", False)
             ' REVIEW.txt is reset to just "review=" so that growth in its length marks new
             ' results. RunCardInSim watches that length, and ProcessResults strips the prefix.
-            ' Windows file names ignore case, so "review.txt" there is this same file.
             strFileOut.Write("review=")
             strFileOut.Flush()
             strFileOut.Close()
@@ -2108,8 +2107,8 @@ Public Class frmEvent
 
             gAppSettings.LastCardOPPath = mstrEventDir
             'need to attempt to pull out the event information...
-            'Pull out the file review.txt
-            Dim tr As New System.IO.StreamReader(gAppSettings.DataDirPath & "review.txt")
+            'Pull out the file REVIEW.txt
+            Dim tr As New System.IO.StreamReader(gAppSettings.DataDirPath & "REVIEW.txt")
             Dim strFullEvent As String = tr.ReadToEnd
             tr.Close()
             If strFullEvent.StartsWith("review=") Then
