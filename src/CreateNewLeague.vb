@@ -164,12 +164,12 @@ newfighter:         Do
                             Else
                                 Dim astrNameParts() As String = nfd.Name.Split(Convert.ToChar(" "))
                                 Select Case astrNameParts.GetUpperBound(0)
-                                    Case 1
+                                    Case 0
                                         ifd.LastName = astrNameParts(0)
-                                    Case 2
+                                    Case 1
                                         ifd.FirstName = astrNameParts(0)
                                         ifd.LastName = astrNameParts(1)
-                                    Case Is > 2
+                                    Case Is > 1
                                         ifd.FirstName = astrNameParts(0)
                                         ifd.NickName = astrNameParts(1)
                                         ifd.LastName = astrNameParts(2)
@@ -254,8 +254,8 @@ newfighter:         Do
 				RaiseEvent Progress("Creating league info file", 100)
 				RaiseEvent Progress("...complete.", 0)
 				RaiseEvent Progress(Environment.NewLine & "***League creation complete***", 0)
-				RaiseEvent Complete()
 			End If
+			RaiseEvent Complete()
 		Catch ex As Exception
 			RaiseEvent ExceptionCaught(ex)
 		End Try
@@ -425,7 +425,7 @@ newfighter:         Do
 		Dim nfd As New NewFighterData()
 		nfd.RawData = LoadRawFighterDataFromSimFile(FighterDataFileName)
 		With nfd
-			.Name = .RawData(0)
+			.Name = .RawData(0).Replace("fighter=", "")
 
 			.Conditioning = Convert.ToDouble(.RawData(5))
 			.Efficiency = Convert.ToDouble(.RawData(6))

@@ -216,7 +216,6 @@ Partial Class frmFighter
         Me.nudWt.Name = "nudWt"
         Me.nudWt.Size = New System.Drawing.Size(48, 20)
         Me.nudWt.TabIndex = 7
-        Me.nudWt.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWt.Value = New Decimal(New Integer() {200, 0, 0, 0})
         '
         'nudHt
@@ -227,7 +226,6 @@ Partial Class frmFighter
         Me.nudHt.Name = "nudHt"
         Me.nudHt.Size = New System.Drawing.Size(40, 20)
         Me.nudHt.TabIndex = 6
-        Me.nudHt.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudHt.Value = New Decimal(New Integer() {72, 0, 0, 0})
         '
         'nudAge
@@ -238,7 +236,6 @@ Partial Class frmFighter
         Me.nudAge.Name = "nudAge"
         Me.nudAge.Size = New System.Drawing.Size(40, 20)
         Me.nudAge.TabIndex = 5
-        Me.nudAge.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudAge.Value = New Decimal(New Integer() {21, 0, 0, 0})
         '
         'cmdRandomLName
@@ -403,7 +400,6 @@ Partial Class frmFighter
         Me.nudPunching.Name = "nudPunching"
         Me.nudPunching.Size = New System.Drawing.Size(48, 20)
         Me.nudPunching.TabIndex = 6
-        Me.nudPunching.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudPunching.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'nudKicking
@@ -416,7 +412,6 @@ Partial Class frmFighter
         Me.nudKicking.Name = "nudKicking"
         Me.nudKicking.Size = New System.Drawing.Size(48, 20)
         Me.nudKicking.TabIndex = 6
-        Me.nudKicking.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudKicking.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblKicking
@@ -438,7 +433,6 @@ Partial Class frmFighter
         Me.nudClinching.Name = "nudClinching"
         Me.nudClinching.Size = New System.Drawing.Size(48, 20)
         Me.nudClinching.TabIndex = 6
-        Me.nudClinching.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudClinching.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblClinching
@@ -469,7 +463,6 @@ Partial Class frmFighter
         Me.nudTakedowns.Name = "nudTakedowns"
         Me.nudTakedowns.Size = New System.Drawing.Size(48, 20)
         Me.nudTakedowns.TabIndex = 6
-        Me.nudTakedowns.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudTakedowns.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label10
@@ -491,7 +484,6 @@ Partial Class frmFighter
         Me.nudSprawl.Name = "nudSprawl"
         Me.nudSprawl.Size = New System.Drawing.Size(48, 20)
         Me.nudSprawl.TabIndex = 6
-        Me.nudSprawl.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSprawl.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label11
@@ -513,7 +505,6 @@ Partial Class frmFighter
         Me.nudGroundPos.Name = "nudGroundPos"
         Me.nudGroundPos.Size = New System.Drawing.Size(48, 20)
         Me.nudGroundPos.TabIndex = 6
-        Me.nudGroundPos.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudGroundPos.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label12
@@ -535,7 +526,6 @@ Partial Class frmFighter
         Me.nudGroundStrike.Name = "nudGroundStrike"
         Me.nudGroundStrike.Size = New System.Drawing.Size(48, 20)
         Me.nudGroundStrike.TabIndex = 6
-        Me.nudGroundStrike.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudGroundStrike.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'nudSubs
@@ -548,7 +538,6 @@ Partial Class frmFighter
         Me.nudSubs.Name = "nudSubs"
         Me.nudSubs.Size = New System.Drawing.Size(48, 20)
         Me.nudSubs.TabIndex = 6
-        Me.nudSubs.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSubs.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblEfficiency
@@ -579,7 +568,6 @@ Partial Class frmFighter
         Me.nudKillerInstinct.Name = "nudKillerInstinct"
         Me.nudKillerInstinct.Size = New System.Drawing.Size(48, 20)
         Me.nudKillerInstinct.TabIndex = 6
-        Me.nudKillerInstinct.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudKillerInstinct.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label14
@@ -601,7 +589,6 @@ Partial Class frmFighter
         Me.nudHeart.Name = "nudHeart"
         Me.nudHeart.Size = New System.Drawing.Size(48, 20)
         Me.nudHeart.TabIndex = 6
-        Me.nudHeart.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudHeart.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label15
@@ -623,7 +610,6 @@ Partial Class frmFighter
         Me.nudToughness.Name = "nudToughness"
         Me.nudToughness.Size = New System.Drawing.Size(48, 20)
         Me.nudToughness.TabIndex = 6
-        Me.nudToughness.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudToughness.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'nudIntelligence
@@ -636,7 +622,6 @@ Partial Class frmFighter
         Me.nudIntelligence.Name = "nudIntelligence"
         Me.nudIntelligence.Size = New System.Drawing.Size(48, 20)
         Me.nudIntelligence.TabIndex = 6
-        Me.nudIntelligence.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudIntelligence.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'Label16
@@ -658,7 +643,6 @@ Partial Class frmFighter
         Me.nudEfficiency.Name = "nudEfficiency"
         Me.nudEfficiency.Size = New System.Drawing.Size(48, 20)
         Me.nudEfficiency.TabIndex = 6
-        Me.nudEfficiency.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudEfficiency.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'cboWtClass
@@ -680,7 +664,6 @@ Partial Class frmFighter
         Me.nudStrength.Name = "nudStrength"
         Me.nudStrength.Size = New System.Drawing.Size(48, 20)
         Me.nudStrength.TabIndex = 6
-        Me.nudStrength.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudStrength.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'nudConditioning
@@ -693,7 +676,6 @@ Partial Class frmFighter
         Me.nudConditioning.Name = "nudConditioning"
         Me.nudConditioning.Size = New System.Drawing.Size(48, 20)
         Me.nudConditioning.TabIndex = 6
-        Me.nudConditioning.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudConditioning.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblStrength
@@ -733,7 +715,6 @@ Partial Class frmFighter
         Me.nudSpeed.Name = "nudSpeed"
         Me.nudSpeed.Size = New System.Drawing.Size(48, 20)
         Me.nudSpeed.TabIndex = 6
-        Me.nudSpeed.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSpeed.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblAggressiveness
@@ -764,7 +745,6 @@ Partial Class frmFighter
         Me.nudAggressiveness.Name = "nudAggressiveness"
         Me.nudAggressiveness.Size = New System.Drawing.Size(48, 20)
         Me.nudAggressiveness.TabIndex = 6
-        Me.nudAggressiveness.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudAggressiveness.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblPunching
@@ -873,7 +853,6 @@ Partial Class frmFighter
         Me.nudIm1.Name = "nudIm1"
         Me.nudIm1.Size = New System.Drawing.Size(48, 20)
         Me.nudIm1.TabIndex = 5
-        Me.nudIm1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblStat1
         '
@@ -901,7 +880,6 @@ Partial Class frmFighter
         Me.nudCoachLevel.Name = "nudCoachLevel"
         Me.nudCoachLevel.Size = New System.Drawing.Size(40, 20)
         Me.nudCoachLevel.TabIndex = 2
-        Me.nudCoachLevel.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudCoachLevel.Value = New Decimal(New Integer() {6, 0, 0, 0})
         '
         'chkTeamDiscount
@@ -914,7 +892,7 @@ Partial Class frmFighter
         'cboTrain
         '
         Me.cboTrain.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboTrain.Items.AddRange(New Object() {"Aggressiveness", "Clinching", "Conditioning", "Efficiency", "GroundPos", "GroundStrike", "Heart", "Intelligence", "Kicking", "KillerInstinct", "Punching", "Submissions", "TakeDowns", "Toughness", "Speed", "Strength", "Sprawl", "Muay Thai", "Wrestling", "BJJ", "Boxing", "Personal Training", "Mental Conditioning"})
+        Me.cboTrain.Items.AddRange(New Object() {"Aggressiveness", "Clinching", "Conditioning", "Efficiency", "GroundPos", "GroundStrike", "Heart", "Intelligence", "Kicking", "Killer Instinct", "Punching", "Submissions", "TakeDowns", "Toughness", "Speed", "Strength", "Sprawl", "Muay Thai", "Wrestling", "BJJ", "Boxing", "Personal Training", "Mental Conditioning"})
         Me.cboTrain.Location = New System.Drawing.Point(8, 8)
         Me.cboTrain.Name = "cboTrain"
         Me.cboTrain.Size = New System.Drawing.Size(121, 21)
@@ -1018,7 +996,6 @@ Partial Class frmFighter
         Me.nudIm2.Name = "nudIm2"
         Me.nudIm2.Size = New System.Drawing.Size(48, 20)
         Me.nudIm2.TabIndex = 5
-        Me.nudIm2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblNewVal2
         '
@@ -1056,7 +1033,6 @@ Partial Class frmFighter
         Me.nudIm3.Name = "nudIm3"
         Me.nudIm3.Size = New System.Drawing.Size(48, 20)
         Me.nudIm3.TabIndex = 5
-        Me.nudIm3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblCost3
         '

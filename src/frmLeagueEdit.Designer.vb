@@ -459,7 +459,6 @@ Partial Public Class frmLeagueEdit
         Me.nudWinDec.Name = "nudWinDec"
         Me.nudWinDec.Size = New System.Drawing.Size(40, 20)
         Me.nudWinDec.TabIndex = 3
-        Me.nudWinDec.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWinDec.Value = New Decimal(New Integer() {4, 0, 0, 65536})
         '
         'nudWinTKO
@@ -472,7 +471,6 @@ Partial Public Class frmLeagueEdit
         Me.nudWinTKO.Name = "nudWinTKO"
         Me.nudWinTKO.Size = New System.Drawing.Size(40, 20)
         Me.nudWinTKO.TabIndex = 2
-        Me.nudWinTKO.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWinTKO.Value = New Decimal(New Integer() {6, 0, 0, 65536})
         '
         'nudWinSub
@@ -485,7 +483,6 @@ Partial Public Class frmLeagueEdit
         Me.nudWinSub.Name = "nudWinSub"
         Me.nudWinSub.Size = New System.Drawing.Size(40, 20)
         Me.nudWinSub.TabIndex = 1
-        Me.nudWinSub.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWinSub.Value = New Decimal(New Integer() {8, 0, 0, 65536})
         '
         'nudWinKO
@@ -498,7 +495,6 @@ Partial Public Class frmLeagueEdit
         Me.nudWinKO.Name = "nudWinKO"
         Me.nudWinKO.Size = New System.Drawing.Size(40, 20)
         Me.nudWinKO.TabIndex = 0
-        Me.nudWinKO.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWinKO.Value = New Decimal(New Integer() {10, 0, 0, 65536})
         '
         'nudWinHigherRank
@@ -511,7 +507,6 @@ Partial Public Class frmLeagueEdit
         Me.nudWinHigherRank.Name = "nudWinHigherRank"
         Me.nudWinHigherRank.Size = New System.Drawing.Size(40, 20)
         Me.nudWinHigherRank.TabIndex = 0
-        Me.nudWinHigherRank.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudWinHigherRank.Value = New Decimal(New Integer() {2, 0, 0, 65536})
         '
         'Label3
@@ -597,7 +592,6 @@ Partial Public Class frmLeagueEdit
         Me.nudLossDecision.Name = "nudLossDecision"
         Me.nudLossDecision.Size = New System.Drawing.Size(40, 20)
         Me.nudLossDecision.TabIndex = 9
-        Me.nudLossDecision.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudLossDecision.Value = New Decimal(New Integer() {2, 0, 0, -2147418112})
         '
         'nudLossTKO
@@ -610,7 +604,6 @@ Partial Public Class frmLeagueEdit
         Me.nudLossTKO.Name = "nudLossTKO"
         Me.nudLossTKO.Size = New System.Drawing.Size(40, 20)
         Me.nudLossTKO.TabIndex = 8
-        Me.nudLossTKO.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudLossTKO.Value = New Decimal(New Integer() {3, 0, 0, -2147418112})
         '
         'nudLossSubmission
@@ -623,7 +616,6 @@ Partial Public Class frmLeagueEdit
         Me.nudLossSubmission.Name = "nudLossSubmission"
         Me.nudLossSubmission.Size = New System.Drawing.Size(40, 20)
         Me.nudLossSubmission.TabIndex = 7
-        Me.nudLossSubmission.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudLossSubmission.Value = New Decimal(New Integer() {4, 0, 0, -2147418112})
         '
         'nudLossKO
@@ -636,7 +628,6 @@ Partial Public Class frmLeagueEdit
         Me.nudLossKO.Name = "nudLossKO"
         Me.nudLossKO.Size = New System.Drawing.Size(40, 20)
         Me.nudLossKO.TabIndex = 5
-        Me.nudLossKO.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudLossKO.Value = New Decimal(New Integer() {5, 0, 0, -2147418112})
         '
         'nudLossToLower
@@ -649,7 +640,6 @@ Partial Public Class frmLeagueEdit
         Me.nudLossToLower.Name = "nudLossToLower"
         Me.nudLossToLower.Size = New System.Drawing.Size(40, 20)
         Me.nudLossToLower.TabIndex = 6
-        Me.nudLossToLower.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudLossToLower.Value = New Decimal(New Integer() {1, 0, 0, -2147418112})
         '
         'Label11

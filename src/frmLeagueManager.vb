@@ -676,8 +676,8 @@ Public Class frmLeagueManager
                     Case TierLevel.Newcomer : tb = CInt(tb * 0.25)
                     Case TierLevel.Veteran : tb = CInt(tb * 0.5)
                 End Select
-                tb += li.Financial.BeltBonus
-                tb += li.Financial.BeltBonus
+                ifd.CurrentCash += tb
+                ifd.CareerEarnings += tb
             End If
 
             ' Record holders are matched by exact fighter name, and the bonus is added to both

@@ -182,7 +182,6 @@ Partial Class frmOptions
         Me.nudRndLength.Name = "nudRndLength"
         Me.nudRndLength.Size = New System.Drawing.Size(40, 20)
         Me.nudRndLength.TabIndex = 3
-        Me.nudRndLength.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudRndLength.Value = New Decimal(New Integer() {5, 0, 0, 0})
         '
         'chkInjuries
@@ -237,7 +236,6 @@ Partial Class frmOptions
         Me.nudInjMajor.Name = "nudInjMajor"
         Me.nudInjMajor.Size = New System.Drawing.Size(48, 20)
         Me.nudInjMajor.TabIndex = 22
-        Me.nudInjMajor.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudInjMajor.Value = New Decimal(New Integer() {5, 0, 0, 0})
         '
         'nudInjMod
@@ -246,7 +244,6 @@ Partial Class frmOptions
         Me.nudInjMod.Name = "nudInjMod"
         Me.nudInjMod.Size = New System.Drawing.Size(48, 20)
         Me.nudInjMod.TabIndex = 21
-        Me.nudInjMod.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudInjMod.Value = New Decimal(New Integer() {20, 0, 0, 0})
         '
         'nudInjMinor
@@ -256,7 +253,6 @@ Partial Class frmOptions
         Me.nudInjMinor.Name = "nudInjMinor"
         Me.nudInjMinor.Size = New System.Drawing.Size(48, 20)
         Me.nudInjMinor.TabIndex = 20
-        Me.nudInjMinor.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudInjMinor.Value = New Decimal(New Integer() {75, 0, 0, 0})
         '
         'Label9
@@ -298,7 +294,6 @@ Partial Class frmOptions
         Me.nudDecision.Name = "nudDecision"
         Me.nudDecision.Size = New System.Drawing.Size(48, 20)
         Me.nudDecision.TabIndex = 15
-        Me.nudDecision.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudDecision.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'nudSub
@@ -308,7 +303,6 @@ Partial Class frmOptions
         Me.nudSub.Name = "nudSub"
         Me.nudSub.Size = New System.Drawing.Size(48, 20)
         Me.nudSub.TabIndex = 14
-        Me.nudSub.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSub.Value = New Decimal(New Integer() {2, 0, 0, 0})
         '
         'nudKO
@@ -318,7 +312,6 @@ Partial Class frmOptions
         Me.nudKO.Name = "nudKO"
         Me.nudKO.Size = New System.Drawing.Size(48, 20)
         Me.nudKO.TabIndex = 13
-        Me.nudKO.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudKO.Value = New Decimal(New Integer() {5, 0, 0, 0})
         '
         'Label5
@@ -360,7 +353,6 @@ Partial Class frmOptions
         Me.nudTKO.Name = "nudTKO"
         Me.nudTKO.Size = New System.Drawing.Size(48, 20)
         Me.nudTKO.TabIndex = 8
-        Me.nudTKO.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudTKO.Value = New Decimal(New Integer() {8, 0, 0, 0})
         '
         'Label2
@@ -377,7 +369,6 @@ Partial Class frmOptions
         Me.nudInjLoser.Name = "nudInjLoser"
         Me.nudInjLoser.Size = New System.Drawing.Size(48, 20)
         Me.nudInjLoser.TabIndex = 6
-        Me.nudInjLoser.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudInjLoser.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'nudInjWinner
@@ -387,7 +378,6 @@ Partial Class frmOptions
         Me.nudInjWinner.Name = "nudInjWinner"
         Me.nudInjWinner.Size = New System.Drawing.Size(48, 20)
         Me.nudInjWinner.TabIndex = 5
-        Me.nudInjWinner.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblInjWinner
         '
@@ -412,7 +402,6 @@ Partial Class frmOptions
         Me.nudInjBase.Name = "nudInjBase"
         Me.nudInjBase.Size = New System.Drawing.Size(48, 20)
         Me.nudInjBase.TabIndex = 2
-        Me.nudInjBase.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudInjBase.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'lblInjBase

@@ -380,6 +380,7 @@ Public Class frmOptions
 
         'Load injury info
         Me.chkTimeGuesstimation.Checked = Me.mufcTemp.UseTimeGuesstimates
+        Me.nudRndLength.Value = Me.mufcTemp.RoundLength
         Me.chkInjuries.Checked = Me.mufcTemp.CalculateInjuries
         ' With no stored row, the controls keep their designer defaults.
         If Me.mufcTemp.Injuries.Rows.Count > 0 Then

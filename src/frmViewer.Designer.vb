@@ -160,7 +160,6 @@ Partial Class frmViewer
         Me.nudSpeed.Name = "nudSpeed"
         Me.nudSpeed.Size = New System.Drawing.Size(48, 20)
         Me.nudSpeed.TabIndex = 1
-        Me.nudSpeed.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSpeed.Value = New Decimal(New Integer() {25, 0, 0, 65536})
         '
         'lblSpeed

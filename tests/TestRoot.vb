@@ -79,16 +79,21 @@ Friend Class TestRoot
     End Function
 
     ''' <summary>
-    ''' Creates a league from the stand-in's data and makes its folder the sim root, as activating
-    ''' it does.
+    ''' Creates a league from the stand-in's data and makes its folder the sim root, which is what
+    ''' activating it leaves live.
     ''' </summary>
     Public Sub ActivateNewLeague(ByVal Specs As NewLeagueSpecs)
+        CreateLeague(Specs)
+        gAppSettings.SimRootPath = gAppSettings.LeaguesDirPath & Specs.Name & ".league"
+        gAppSettings.Save()
+    End Sub
+
+    Public Sub CreateLeague(ByVal Specs As NewLeagueSpecs)
         Dim clCreator As New CreateNewLeague(Specs)
         Dim exCaught As Exception = Nothing
         AddHandler clCreator.ExceptionCaught, Sub(ex As Exception) exCaught = ex
         clCreator.CreateLeague()
         Assert.Null(exCaught)
-        gAppSettings.SimRootPath = gAppSettings.LeaguesDirPath & Specs.Name & ".league"
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
