@@ -237,6 +237,7 @@ Public Class frmOptions
 
             'Save other parameters
             gAppSettings.SimRootPath = txtSimRootPath.Text
+            gAppSettings.Save()
 
             'Close form
             Me.Close()

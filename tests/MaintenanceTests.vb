@@ -77,7 +77,7 @@ Public Class MaintenanceTests
             Dim ufc As New FightFormatOptions.UFCOptions
             ufc.Load()
             Assert.Equal(3, ufc.RoundLength)
-            Assert.Equal(tr.Path & "root\", gAppSettings.SimRootPath)
+            Assert.Equal(tr.Path & "root\", AppSettings.Load().SimRootPath)
         End Using
     End Sub
 End Class
