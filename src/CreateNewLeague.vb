@@ -36,7 +36,7 @@ Class CreateNewLeague
 			RaiseEvent Progress("", 50)
 			System.IO.Directory.CreateDirectory(strLeagueDirPath & "\DATA")
 			RaiseEvent Progress("", 75)
-			System.IO.Directory.CreateDirectory(strLeagueDirPath & "\DATA\EVENTS")
+			System.IO.Directory.CreateDirectory(strLeagueDirPath & "\DATA\Events")
 			System.IO.Directory.CreateDirectory(strLeagueDirPath & "\DATA\MOVES")
 			RaiseEvent Progress("", 100)
 

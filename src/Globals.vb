@@ -1024,7 +1024,7 @@ Public Class Globals
 
     Public ReadOnly Property EventsDirPath() As String
       Get
-        Return mstrSimRootPath & "DATA\EVENTS\"
+        Return mstrSimRootPath & "DATA\Events\"
       End Get
     End Property
 

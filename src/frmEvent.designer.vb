@@ -214,6 +214,7 @@ Partial Class frmEvent
         'lvFighter1
         '
         Me.lvFighter1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.lvcOne, Me.lvcTwo, Me.lvcThree})
+        Me.lvFighter1.ContextMenu = Me.cmnuFList
         Me.lvFighter1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lvFighter1.FullRowSelect = True
         Me.lvFighter1.GridLines = True
@@ -350,6 +351,7 @@ Partial Class frmEvent
         'lvFighter2
         '
         Me.lvFighter2.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3})
+        Me.lvFighter2.ContextMenu = Me.cmnuFList
         Me.lvFighter2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lvFighter2.FullRowSelect = True
         Me.lvFighter2.GridLines = True

@@ -420,7 +420,13 @@ Public Class frmEvent
     End Sub
 
     Private Sub cmnuFListScout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuFListScout.Click
-
+        Try
+            Dim ifdTemp As IntegratedFighterData = CType(CType(cmnuFList.SourceControl, ListView).SelectedItems(0).Tag, IntegratedFighterData)
+            Dim frmTemp As New frmMsgBox(GetScoutingReport(ifdTemp), ifdTemp.Name & " Scouting Report")
+            frmTemp.ShowDialog(Me)
+        Catch oEx As Exception
+            MessageBox.Show(oEx.Message)
+        End Try
     End Sub
 #Region " Supporting functions "
     Private Function GetBlankEventDataSet() As DataSet
@@ -520,7 +526,7 @@ Public Class frmEvent
             Dim alDirs() As String = System.IO.Directory.GetDirectories(strDir)
 
             For Each strTemp In alDirs
-                Dim strInt As String = strTemp.Replace(strDir & "\", "")
+                Dim strInt As String = System.IO.Path.GetFileName(strTemp)
                 j = strInt.IndexOf("_")
                 If j > -1 Then
                     i = Convert.ToInt32(strInt.Substring(0, j))
@@ -1170,7 +1176,7 @@ Public Class frmEvent
                         strBuilder = "10 - "
                     Case 3
                         'Could be a 10 and a 9 together... 
-                        Dim j As Integer = astrTemp(1).IndexOf("10")
+                        Dim j As Integer = astrTemp(i).IndexOf("10")
                         If j = 0 Then
                             'ten is at the start of the string...
                             strBuilder &= 10
@@ -1645,7 +1651,7 @@ Public Class frmEvent
                         For Each riTemp In alRoundInfo
                             With riTemp
                                 dblIncrement = Convert.ToDouble(rtbTemp.Text.Substring(intCRLFIndex + 1, 5)) * .TimeIncrement
-                                If intCurLine < .EndIndex Then
+                                If intCRLFIndex < .EndIndex Then
                                     ' Elapsed time is capped at the round's length, so rounding
                                     ' across many lines cannot show a time past the end of the
                                     ' round.
@@ -2209,6 +2215,8 @@ Public Class frmEvent
                             'Challenger won. . . 
                             ifdWinner.Title = ifdLoser.Title
                             ifdLoser.Title = ""
+                            SaveIntegratedFighterData(ifdWinner, gAppSettings.FighterDirPath & ifdWinner.FighterDataFile & ".ifd")
+                            SaveIntegratedFighterData(ifdLoser, gAppSettings.FighterDirPath & ifdLoser.FighterDataFile & ".ifd")
                             strEventInfo = gcLF & ifdWinner.Name & " WINS THE TITLE!!!!!" & gcCaret & 5
                         End If
                     End If

@@ -193,7 +193,7 @@ Public Class frmLeagueManager
             Dim iCnt As Integer
             Dim s As String
             For iCnt = 0 To sdir.GetUpperBound(0)
-                s = sdir(iCnt).Substring(sdir(iCnt).LastIndexOf("\") + 1)
+                s = System.IO.Path.GetFileName(sdir(iCnt))
                 colSD.Add(s)
             Next
 

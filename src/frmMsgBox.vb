@@ -21,6 +21,7 @@ Public Class frmMsgBox
         cmdOK.SetBounds(453, 346, 75, 23)
         Me.Controls.AddRange(New Control() {txtMessage, cmdOK})
         Me.AcceptButton = cmdOK
+        Me.ActiveControl = cmdOK
         Me.ClientSize = New Size(536, 377)
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.StartPosition = FormStartPosition.CenterParent

@@ -204,7 +204,7 @@ Partial Class frmViewer
         Me.lblRound.Font = New System.Drawing.Font("Arial Unicode MS", 15.75!, System.Drawing.FontStyle.Bold)
         Me.lblRound.Location = New System.Drawing.Point(384, 32)
         Me.lblRound.Name = "lblRound"
-        Me.lblRound.Size = New System.Drawing.Size(116, 23)
+        Me.lblRound.Size = New System.Drawing.Size(116, 30)
         Me.lblRound.TabIndex = 5
         Me.lblRound.Text = "Round"
         Me.lblRound.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -24,25 +24,27 @@ Friend Class DialogAnswers
         mtmrPoll.Start()
     End Sub
 
+    Private Shared Function Find(ByVal Parent As Control, ByVal Match As Func(Of Control, Boolean)) As Control
+        For Each c As Control In Parent.Controls
+            If Match(c) Then Return c
+            Dim cFound As Control = Find(c, Match)
+            If cFound IsNot Nothing Then Return cFound
+        Next
+        Return Nothing
+    End Function
+
     Public Shared Function Press(ByVal Button As String) As Action(Of Form)
         Return Sub(f As Form)
-                   For Each c As Control In f.Controls
-                       If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = Button Then
-                           CType(c, Button).PerformClick()
-                           Exit Sub
-                       End If
-                   Next
-                   f.Close()
+                   Dim c As Control = Find(f, Function(x) TypeOf x Is Button AndAlso x.Text.Replace("&", "") = Button)
+                   If c Is Nothing Then f.Close() Else CType(c, Button).PerformClick()
                End Sub
     End Function
 
-    ''' <summary>Types the text into the dialog's text box and presses OK.</summary>
-    Public Shared Function Enter(ByVal Text As String) As Action(Of Form)
+    ''' <summary>Types the text into the dialog's first text box (or editable combo box) and presses the button.</summary>
+    Public Shared Function Enter(ByVal Text As String, Optional ByVal Button As String = "OK") As Action(Of Form)
         Return Sub(f As Form)
-                   For Each c As Control In f.Controls
-                       If TypeOf c Is TextBox Then c.Text = Text
-                   Next
-                   Press("OK")(f)
+                   Find(f, Function(x) TypeOf x Is TextBox OrElse (TypeOf x Is ComboBox AndAlso CType(x, ComboBox).DropDownStyle <> ComboBoxStyle.DropDownList)).Text = Text
+                   Press(Button)(f)
                End Sub
     End Function
 
