@@ -28,6 +28,41 @@ Public Class LeagueTests
     End Sub
 
     <Fact>
+    Public Sub NewLeagueDialogRefusesBadInputThenBuildsTheLeagueOnItsThread()
+        Using tr As New TestRoot(True), f As New frmLeagueEdit(frmLeagueEdit.FormType.Create)
+            Directory.CreateDirectory(gAppSettings.LeaguesDirPath & "Taken.league")
+            f.Show()
+            Dim astrMessages As New ArrayList
+            For Each astrInput() As String In New String()() {
+                    New String() {"", "140", "34", "43"}, New String() {"Default", "140", "34", "43"}, New String() {"Taken", "140", "34", "43"},
+                    New String() {"Fresh", "99", "34", "1"}, New String() {"Fresh", "140", "35", "43"}, New String() {"Fresh", "140", "34", "44"}}
+                f.txtName.Text = astrInput(0)
+                f.txtStatsCap.Text = astrInput(1)
+                CallPrivate(f, "me_Stats_LostFocus", Nothing, EventArgs.Empty)
+                f.txtTier1.Text = astrInput(2)
+                f.txtRandomCaps.Text = astrInput(3)
+                Using da As New DialogAnswers(DialogAnswers.Press("OK"))
+                    f.cmdOK.PerformClick()
+                    Application.DoEvents()
+                    astrMessages.Add(da.Messages(0))
+                End Using
+            Next
+            Assert.Equal(New Object() {"Name for new league must be supplied.", "New league name cannot be 'default'.", "A league with this name already exists.",
+                                       "Stat Cap must be between 100 and 175.", "Robocan tier distribution must equal 100.", "Randomize Cap value must be between 0 and 43."}, astrMessages.ToArray())
+
+            f.txtRandomCaps.Text = "43"
+            f.cmdOK.PerformClick()
+            Dim t As Threading.Thread = CType(GetType(frmLeagueEdit).GetField("tCreationThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Threading.Thread)
+            While t.IsAlive
+                Application.DoEvents()
+            End While
+            Application.DoEvents()
+            Assert.False(f.cmdOK.Enabled)
+            Assert.Equal("Fresh", LoadLeagueInfo(gAppSettings.LeaguesDirPath & "Fresh.league\DATA\league.info").Name)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LeagueWithoutRoboCansStillReportsCompletion()
         Using tr As New TestRoot(True)
             Dim nls As New NewLeagueSpecs
