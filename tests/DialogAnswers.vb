@@ -70,4 +70,16 @@ Friend Module PrivateAccess
     Public Function CallPrivate(ByVal Target As Object, ByVal Name As String, ByVal ParamArray Args() As Object) As Object
         Return Target.GetType().GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, Args)
     End Function
+
+    ''' <summary>
+    ''' Waits for the worker thread a form keeps in a private field while the form's own thread
+    ''' answers the calls the worker hands it.
+    ''' </summary>
+    Public Sub WaitForThread(ByVal Target As Object, ByVal FieldName As String)
+        Dim t As Threading.Thread = CType(Target.GetType().GetField(FieldName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Target), Threading.Thread)
+        While t.IsAlive
+            Application.DoEvents()
+        End While
+        Application.DoEvents()
+    End Sub
 End Module

@@ -18,33 +18,12 @@ Public Class EventTests
         Return astrFights(astrFights.Length - 1)
     End Function
 
-    ''' <summary>Runs a card the way the event window does, with the stand-in between.</summary>
-    Private Shared Function RunEvent(ByVal EventName As String, ByVal EventNum As Integer, ByVal Card As ArrayList, ByVal Seed As Integer) As FinalResults()
-        Dim se As New SimEventDriver(EventName, EventNum, "", Card)
-        se.CreateCardFiles()
-        Simulator.Program.RunCard(gAppSettings.SimRootPath, New Random(Seed))
-        se.ProcessTheResultsFiles()
-        Dim alResults As New ArrayList
-        For Each strFrf As String In Directory.GetFiles(gAppSettings.EventsDirPath & EventName & "\" & EventNum, "*.frf")
-            alResults.Add(FinalResults.Load(strFrf))
-        Next
-        Return CType(alResults.ToArray(GetType(FinalResults)), FinalResults())
-    End Function
-
-    Private Shared Sub WaitFor(ByVal Form As frmEvent)
-        Dim t As Threading.Thread = CType(GetType(frmEvent).GetField("tSim", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), Threading.Thread)
-        While t.IsAlive
-            Application.DoEvents()
-        End While
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub EventMatchupsAreListedAndTheViewerPlaysThemThenMarksTheEventViewed()
         Using tr As New TestRoot(True)
             tr.ActivateNewLeague(TestRoot.DefaultSpecs("Show"))
             Dim alFighters As ArrayList = GetFighterListAllUnsorted("LWS.txt")
-            Dim frResults() As FinalResults = RunEvent("Show", 3, New ArrayList(New Object() {MatchUpOf(CType(alFighters(0), IntegratedFighterData), CType(alFighters(1), IntegratedFighterData)), MatchUpOf(CType(alFighters(2), IntegratedFighterData), CType(alFighters(3), IntegratedFighterData))}), 5)
+            Dim frResults() As FinalResults = SimEventDriver.RunEvent("Show", 3, New ArrayList(New Object() {MatchUpOf(CType(alFighters(0), IntegratedFighterData), CType(alFighters(1), IntegratedFighterData)), MatchUpOf(CType(alFighters(2), IntegratedFighterData), CType(alFighters(3), IntegratedFighterData))}), 5)
             Using m As New frmLeagueManager
                 m.Show()
                 Dim tnEvent As TreeNode = m.trvFighterMgmt.Nodes(1).Nodes(0).Nodes(0)
@@ -89,7 +68,7 @@ Public Class EventTests
         Using tr As New TestRoot(True)
             tr.ActivateNewLeague(TestRoot.DefaultSpecs("Open"))
             Dim alFighters As ArrayList = GetFighterListAllUnsorted("MWS.txt")
-            Dim fr As FinalResults = RunEvent("Open", 1, New ArrayList(New Object() {MatchUpOf(CType(alFighters(0), IntegratedFighterData), CType(alFighters(1), IntegratedFighterData))}), 2)(0)
+            Dim fr As FinalResults = SimEventDriver.RunEvent("Open", 1, New ArrayList(New Object() {MatchUpOf(CType(alFighters(0), IntegratedFighterData), CType(alFighters(1), IntegratedFighterData))}), 2)(0)
             Dim strFrf As String = Directory.GetFiles(gAppSettings.EventsDirPath & "Open\1", "*.frf")(0)
             Using v As New frmViewer, da As New DialogAnswers(DialogAnswers.Enter(strFrf, "Open"), DialogAnswers.Press("Cancel"))
                 v.Show()
@@ -137,7 +116,7 @@ Public Class EventTests
                 Assert.DoesNotContain("random fighter", CStr(fe.lstCard.Items(1)))
 
                 fe.cmdCreateCardFiles.PerformClick()
-                WaitFor(fe)
+                WaitForThread(fe, "tSim")
                 Dim strCard As String = File.ReadAllText(gAppSettings.DataDirPath & "CARD.txt")
                 Assert.StartsWith("card=" & ifdChamp.Name & "___" & ifdChamp.FighterDataFile & ".txt___0___", strCard)
                 Assert.EndsWith("&nextf=0&totalf=2", strCard)
@@ -149,7 +128,7 @@ Public Class EventTests
 
                 Simulator.Program.RunCard(gAppSettings.SimRootPath, New Random(1))
                 fe.cmdProcessResults.PerformClick()
-                WaitFor(fe)
+                WaitForThread(fe, "tSim")
                 fe.Close()
             End Using
             Assert.Equal(2, Directory.GetFiles(gAppSettings.EventsDirPath & "Night\1", "*.frf").Length)
@@ -173,7 +152,7 @@ Public Class EventTests
                 Dim ifdOne As IntegratedFighterData = LoadIfd(ifdChamp)
                 Dim ifdTwo As IntegratedFighterData = LoadIfd(CType(alFighters(intSeed), IntegratedFighterData))
                 If ifdOne.Title.Length = 0 Then ifdOne = LoadIfd(CType(alFighters(intSeed + 30), IntegratedFighterData))
-                Dim fr As FinalResults = RunEvent("Belt", intSeed, New ArrayList(New Object() {MatchUpOf(LoadIfd(ifdOne), LoadIfd(ifdTwo), True)}), intSeed)(0)
+                Dim fr As FinalResults = SimEventDriver.RunEvent("Belt", intSeed, New ArrayList(New Object() {MatchUpOf(LoadIfd(ifdOne), LoadIfd(ifdTwo), True)}), intSeed)(0)
                 Dim ifdWinner, ifdLoser As IntegratedFighterData
                 If fr.Summary.Winner = ifdOne.Name Then
                     ifdWinner = ifdOne : ifdLoser = ifdTwo

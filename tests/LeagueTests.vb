@@ -52,11 +52,7 @@ Public Class LeagueTests
 
             f.txtRandomCaps.Text = "43"
             f.cmdOK.PerformClick()
-            Dim t As Threading.Thread = CType(GetType(frmLeagueEdit).GetField("tCreationThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Threading.Thread)
-            While t.IsAlive
-                Application.DoEvents()
-            End While
-            Application.DoEvents()
+            WaitForThread(f, "tCreationThread")
             Assert.False(f.cmdOK.Enabled)
             Assert.Equal("Fresh", LoadLeagueInfo(gAppSettings.LeaguesDirPath & "Fresh.league\DATA\league.info").Name)
         End Using

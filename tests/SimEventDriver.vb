@@ -29,6 +29,19 @@ Friend Class SimEventDriver
         Assert.Null(Caught)
     End Sub
 
+    ''' <summary>Runs a card the way the event window does, with the stand-in between.</summary>
+    Public Shared Function RunEvent(ByVal EventName As String, ByVal EventNum As Integer, ByVal Card As ArrayList, ByVal Seed As Integer) As FinalResults()
+        Dim se As New SimEventDriver(EventName, EventNum, "", Card)
+        se.CreateCardFiles()
+        Simulator.Program.RunCard(gAppSettings.SimRootPath, New Random(Seed))
+        se.ProcessTheResultsFiles()
+        Dim alResults As New ArrayList
+        For Each strFrf As String In Directory.GetFiles(gAppSettings.EventsDirPath & EventName & "\" & EventNum, "*.frf")
+            alResults.Add(FinalResults.Load(strFrf))
+        Next
+        Return CType(alResults.ToArray(GetType(FinalResults)), FinalResults())
+    End Function
+
     ''' <summary>
     ''' Calls one of SimEvent's private helpers.
     ''' </summary>

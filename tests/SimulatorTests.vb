@@ -19,14 +19,9 @@ Public Class SimulatorTests
                     mu.FighterTwo = CType(alFighters(intSeed * 4 + i * 2 + 1), IntegratedFighterData)
                     alCard.Add(mu)
                 Next
-                Dim se As New SimEventDriver("Sim", intSeed, "", alCard)
-                se.CreateCardFiles()
-                Simulator.Program.RunCard(gAppSettings.SimRootPath, New Random(intSeed))
-                se.ProcessTheResultsFiles()
-                Dim astrFrf() As String = Directory.GetFiles(gAppSettings.EventsDirPath & "Sim\" & intSeed, "*.frf")
-                Assert.Equal(2, astrFrf.Length)
-                For Each strFrf As String In astrFrf
-                    Dim fr As FinalResults = FinalResults.Load(strFrf)
+                Dim frResults() As FinalResults = SimEventDriver.RunEvent("Sim", intSeed, alCard, intSeed)
+                Assert.Equal(2, frResults.Length)
+                For Each fr As FinalResults In frResults
                     If fr.ResultsText.Contains("JUDGES TALLY") Then bDecision = True Else bFinish = True
                     Assert.Contains("STATS FOR", fr.ResultsText)
                 Next
