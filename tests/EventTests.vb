@@ -217,6 +217,15 @@ Public Class EventWindowTests
                 fe.cmdAddFight.PerformClick()
                 fe.cmnuCardClear.PerformClick()
                 Assert.Equal(0, fe.lstCard.Items.Count)
+
+                fe.cboWtClass1.SelectedIndex = 4
+                fe.cboTier.SelectedIndex = 3
+                Assert.Equal(26, fe.lvFighter2.Items.Count)
+                Dim li As LeagueInfo = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
+                For i As Integer = 1 To 25
+                    Assert.Equal(TierLevel.Elite, GetTierFromStatTotal(CType(fe.lvFighter1.Items(i).Tag, IntegratedFighterData).StatTotal, li))
+                Next
+                Assert.Equal("Lightweight", fe.cboWtClass2.Text)
                 fe.Close()
             End Using
         End Using
