@@ -14,7 +14,12 @@ Public Class MaintenanceTests
             ifdChamp.Title = "Heavyweight Champion"
             SaveIntegratedFighterData(ifdChamp, gAppSettings.FighterDirPath & ifdChamp.FighterDataFile & ".ifd")
             File.WriteAllText(gAppSettings.DataDirPath & "RECORDS.txt", "records=1&ANAME$=" & ifdHolder.Name & "&AREC$=MOST WINS&")
-            Dim intAge As Integer = CInt(LoadRawFighterDataFromSimFile(ifdHolder.FighterDataFile)(RawData.Age))
+            ' Both stay under 30, so ageing leaves their stats and tiers as they are.
+            For Each ifd As IntegratedFighterData In New IntegratedFighterData() {ifdChamp, ifdHolder}
+                Dim astrRaw() As String = LoadRawFighterDataFromSimFile(ifd.FighterDataFile)
+                astrRaw(RawData.Age) = "25"
+                File.WriteAllText(gAppSettings.FighterDirPath & ifd.FighterDataFile & ".txt", String.Join("........", astrRaw))
+            Next
             Dim intBelt As Integer = CInt(300 * New Double() {0.25, 0.5, 1}(GetTierFromStatTotal(ifdChamp.StatTotal, li)))
 
             Using f As New frmLeagueManager
@@ -33,7 +38,7 @@ Public Class MaintenanceTests
             Assert.Equal(ifdChamp.CareerEarnings + 2 * intBelt, ifdAfter.CareerEarnings)
             ifdAfter = LoadIntegratedFighterData(gAppSettings.FighterDirPath & ifdHolder.FighterDataFile & ".ifd")
             Assert.Equal(ifdHolder.CurrentCash + 300, ifdAfter.CurrentCash)
-            Assert.Equal(intAge + 1, CInt(LoadRawFighterDataFromSimFile(ifdHolder.FighterDataFile)(RawData.Age)))
+            Assert.Equal("26", LoadRawFighterDataFromSimFile(ifdHolder.FighterDataFile)(RawData.Age))
             Assert.Equal(6, LoadLeagueInfo(gAppSettings.DataDirPath & "league.info").TotalQuarters)
         End Using
     End Sub

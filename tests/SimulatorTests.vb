@@ -15,8 +15,8 @@ Public Class SimulatorTests
                 Dim alCard As New ArrayList
                 For i As Integer = 0 To 1
                     Dim mu As New MatchUp
-                    mu.FighterOne = CType(alFighters(intSeed * 4 + i * 2), IntegratedFighterData)
-                    mu.FighterTwo = CType(alFighters(intSeed * 4 + i * 2 + 1), IntegratedFighterData)
+                    mu.FighterOne = CType(alFighters((intSeed * 4 + i * 2) Mod 72), IntegratedFighterData)
+                    mu.FighterTwo = CType(alFighters((intSeed * 4 + i * 2 + 1) Mod 72), IntegratedFighterData)
                     alCard.Add(mu)
                 Next
                 Dim frResults() As FinalResults = SimEventDriver.RunEvent("Sim", intSeed, alCard, intSeed)
