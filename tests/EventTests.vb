@@ -132,7 +132,8 @@ Public Class EventTests
                 fe.Close()
             End Using
             Assert.Equal(2, Directory.GetFiles(gAppSettings.EventsDirPath & "Night\1", "*.frf").Length)
-            Assert.Equal(1, LoadIfd(ifdChamp).Wins + LoadIfd(ifdChamp).Losses + LoadIfd(ifdChamp).Draws)
+            Dim ifdAfter As IntegratedFighterData = LoadIfd(ifdChamp)
+            Assert.Equal(1, ifdAfter.Wins + ifdAfter.Losses + ifdAfter.Draws)
         End Using
     End Sub
 

@@ -108,7 +108,7 @@ Public Class FighterTests
         Using tr As New TestRoot(True)
             tr.ActivateNewLeague(TestRoot.DefaultSpecs("Make"))
             Using f As frmFighter = FighterForm(frmFighter.FormMode.Creating, Nothing), da As New DialogAnswers()
-                Assert.EndsWith("- 31 points left", f.Text.Replace(" 0 points", ""))
+                Assert.EndsWith("- 31 points left", f.Text)
                 f.cmdSave.PerformClick()
                 Application.DoEvents()
                 Assert.Equal("First name cannot be blank." & Environment.NewLine & "Last name cannot be blank." & Environment.NewLine, da.Messages(0))
