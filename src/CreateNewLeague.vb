@@ -1,8 +1,9 @@
 Imports NHBFightViewer.Globals
 ''' <summary>
-''' Builds a new league folder tree, copies the base data files into it and, when RoboCans is set,
-''' fills each weight class with generated fighters and saves the league settings. Progress,
-''' completion and errors reach the caller only through the events; exceptions are not rethrown.
+''' Builds a new league folder tree, copies the base data files into it, fills each weight class
+''' with generated fighters when RoboCans is set or leaves it empty, and saves the league
+''' settings. Progress, completion and errors reach the caller only through the events;
+''' exceptions are not rethrown.
 ''' </summary>
 Class CreateNewLeague
 #Region "Public events"
@@ -239,22 +240,25 @@ newfighter:         Do
                     RaiseEvent Progress("...complete.", 0)
 
                 Next 'class file
-
-
-                Dim retLgInfo As New LeagueInfo
-				retLgInfo.Name = mlsNew.Name
-				retLgInfo.Description = mlsNew.Description
-				retLgInfo.Tier1Cieling = mlsNew.Tier1Cieling
-				retLgInfo.Tier2Cieling = mlsNew.Tier2Cieling
-				retLgInfo.Tier3Cieling = mlsNew.Tier3Cieling
-				retLgInfo.SP = mlsNew.StarPoints
-				retLgInfo.Financial = mlsNew.Financial
-				retLgInfo.StatFloor = mlsNew.StatFloor
-				SaveLeagueInfo(retLgInfo, strLeagueDirPath & "\DATA\league.info")
-				RaiseEvent Progress("Creating league info file", 100)
-				RaiseEvent Progress("...complete.", 0)
-				RaiseEvent Progress(Environment.NewLine & "***League creation complete***", 0)
+			Else
+				For Each strClassFileName In gastrWtClassFiles
+					IO.File.WriteAllText(strLeagueDirPath & "\FIGHTER\" & strClassFileName, strClassFileName.Replace("S.txt", "").ToLower() & "fighters=0")
+				Next
 			End If
+
+			Dim retLgInfo As New LeagueInfo
+			retLgInfo.Name = mlsNew.Name
+			retLgInfo.Description = mlsNew.Description
+			retLgInfo.Tier1Cieling = mlsNew.Tier1Cieling
+			retLgInfo.Tier2Cieling = mlsNew.Tier2Cieling
+			retLgInfo.Tier3Cieling = mlsNew.Tier3Cieling
+			retLgInfo.SP = mlsNew.StarPoints
+			retLgInfo.Financial = mlsNew.Financial
+			retLgInfo.StatFloor = mlsNew.StatFloor
+			SaveLeagueInfo(retLgInfo, strLeagueDirPath & "\DATA\league.info")
+			RaiseEvent Progress("Creating league info file", 100)
+			RaiseEvent Progress("...complete.", 0)
+			RaiseEvent Progress(Environment.NewLine & "***League creation complete***", 0)
 			RaiseEvent Complete()
 		Catch ex As Exception
 			RaiseEvent ExceptionCaught(ex)

@@ -356,10 +356,11 @@ Partial Public Class frmFighter
         FightersListFileText = sr.ReadToEnd
         sr.Close()
 
-        ' The list file must hold "fighters=" followed by the count and a dot. For example,
-        ' "fighters=12........" is read as 12 and rewritten as 13.
+        ' The list file must hold "fighters=" followed by the count and a dot or the end of the
+        ' file. For example, "fighters=12........" is read as 12 and rewritten as 13.
         TotalFightersString = FightersListFileText.IndexOf("fighters=") + "fighters=".Length
         DotLoc = FightersListFileText.IndexOf(".", TotalFightersString)
+        If DotLoc = -1 Then DotLoc = FightersListFileText.Length
         NumberOfFighters = Convert.ToInt32(FightersListFileText.Substring(TotalFightersString, (DotLoc - TotalFightersString)))
         FightersListFileText = FightersListFileText.Replace("fighters=" & NumberOfFighters.ToString, "fighters=" & (NumberOfFighters + 1).ToString)
         ' The new entry is appended as name___file.txt after the same eight-dot separator, so the

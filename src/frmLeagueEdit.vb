@@ -123,8 +123,28 @@ Partial Public Class frmLeagueEdit
                 .Description = Me.txtDescription.Text
                 .StatsCap = Convert.ToInt32(Me.txtStatsCap.Text)
                 .RoboCans = Me.chkCreateFighters.Checked
-                ' Tier, random cap, star point and purse values are copied only when robo cans are
-                ' created. Otherwise they are left unset here.
+                .Tier1Cieling = Me.mintStatTier(0)
+                .Tier2Cieling = Me.mintStatTier(1)
+                .Tier3Cieling = Me.mintStatTier(2)
+                .StatFloor = Convert.ToInt32(Me.txtStatMin.Text)
+                .StarPoints.LossDecision = Convert.ToDouble(Me.nudLossDecision.Value)
+                .StarPoints.LossKO = Convert.ToDouble(Me.nudLossKO.Value)
+                .StarPoints.LossSub = Convert.ToDouble(Me.nudLossSubmission.Value)
+                .StarPoints.LossTKO = Convert.ToDouble(Me.nudLossTKO.Value)
+                .StarPoints.LossToLower = Convert.ToDouble(Me.nudLossToLower.Value)
+                .StarPoints.WinDecision = Convert.ToDouble(Me.nudWinDec.Value)
+                .StarPoints.WinKO = Convert.ToDouble(Me.nudWinKO.Value)
+                .StarPoints.WinOverHigher = Convert.ToDouble(Me.nudWinHigherRank.Value)
+                .StarPoints.WinSub = Convert.ToDouble(Me.nudWinSub.Value)
+                .StarPoints.WinTKO = Convert.ToDouble(Me.nudWinTKO.Value)
+                .StarPoints.EquivalentSkillRankSpan = Convert.ToInt32(Me.txtEquivSkill.Text)
+                .Financial.BeltBonus = Convert.ToInt32(Me.txtBeltBonus.Text)
+                .Financial.LossPenalty = Convert.ToInt32(Me.txtLossPenalty.Text)
+                .Financial.RecordBonus = Convert.ToInt32(Me.txtRecordBonus.Text)
+                .Financial.StartPurse = Convert.ToInt32(Me.txtStartingPurse.Text)
+                .Financial.WinBonus = Convert.ToInt32(Me.txtWinBonus.Text)
+                ' Auto-train, random cap, random name and tier share values are copied only when
+                ' robo cans are created. Otherwise they are left unset here.
                 If .RoboCans Then
                     .AutoTrainDefault = Me.chkAutoTrain.Checked
                     .RandomCaps = Me.chkRandomCaps.Checked
@@ -133,26 +153,6 @@ Partial Public Class frmLeagueEdit
                     .Tier1Distribution = Convert.ToInt32(Me.txtTier1.Text)
                     .Tier2Distribution = Convert.ToInt32(Me.txtTier2.Text)
                     .Tier3Distribution = Convert.ToInt32(Me.txtTier3.Text)
-                    .Tier1Cieling = Me.mintStatTier(0)
-                    .Tier2Cieling = Me.mintStatTier(1)
-                    .Tier3Cieling = Me.mintStatTier(2)
-                    .StatFloor = Convert.ToInt32(Me.txtStatMin.Text)
-                    .StarPoints.LossDecision = Convert.ToDouble(Me.nudLossDecision.Value)
-                    .StarPoints.LossKO = Convert.ToDouble(Me.nudLossKO.Value)
-                    .StarPoints.LossSub = Convert.ToDouble(Me.nudLossSubmission.Value)
-                    .StarPoints.LossTKO = Convert.ToDouble(Me.nudLossTKO.Value)
-                    .StarPoints.LossToLower = Convert.ToDouble(Me.nudLossToLower.Value)
-                    .StarPoints.WinDecision = Convert.ToDouble(Me.nudWinDec.Value)
-                    .StarPoints.WinKO = Convert.ToDouble(Me.nudWinKO.Value)
-                    .StarPoints.WinOverHigher = Convert.ToDouble(Me.nudWinHigherRank.Value)
-                    .StarPoints.WinSub = Convert.ToDouble(Me.nudWinSub.Value)
-                    .StarPoints.WinTKO = Convert.ToDouble(Me.nudWinTKO.Value)
-                    .StarPoints.EquivalentSkillRankSpan = Convert.ToInt32(Me.txtEquivSkill.Text)
-                    .Financial.BeltBonus = Convert.ToInt32(Me.txtBeltBonus.Text)
-                    .Financial.LossPenalty = Convert.ToInt32(Me.txtLossPenalty.Text)
-                    .Financial.RecordBonus = Convert.ToInt32(Me.txtRecordBonus.Text)
-                    .Financial.StartPurse = Convert.ToInt32(Me.txtStartingPurse.Text)
-                    .Financial.WinBonus = Convert.ToInt32(Me.txtWinBonus.Text)
                 End If
             End With
 

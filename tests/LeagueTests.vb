@@ -59,16 +59,32 @@ Public Class LeagueTests
     End Sub
 
     <Fact>
-    Public Sub LeagueWithoutRoboCansStillReportsCompletion()
-        Using tr As New TestRoot(True)
-            Dim nls As New NewLeagueSpecs
-            nls.Name = "Bare"
-            Dim clCreator As New CreateNewLeague(nls)
-            Dim bComplete As Boolean
-            AddHandler clCreator.Complete, Sub() bComplete = True
-            clCreator.CreateLeague()
-            Assert.True(bComplete)
-            Assert.True(File.Exists(gAppSettings.LeaguesDirPath & "Bare.league\DATA\RECORDS.txt"))
+    Public Sub LeagueWithoutRoboCansGetsItsOwnInfoAndEmptyClassesThatTakeANewFighter()
+        Using tr As New TestRoot(True), f As New frmLeagueEdit(frmLeagueEdit.FormType.Create)
+            SaveLeagueInfo(New LeagueInfo With {.Name = "Alpha"}, gAppSettings.DataDirPath & "league.info")
+            f.Show()
+            f.txtName.Text = "Bare"
+            f.chkCreateFighters.Checked = False
+            f.cmdOK.PerformClick()
+            WaitForThread(f, "tCreationThread")
+            Assert.False(f.cmdOK.Enabled)
+            tr.Activate("Bare")
+            Assert.True(File.Exists(gAppSettings.DataDirPath & "RECORDS.txt"))
+            Dim li As LeagueInfo = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
+            Assert.Equal(New Object() {"Bare", 111, 125, 140, 97, 500}, New Object() {li.Name, li.Tier1Cieling, li.Tier2Cieling, li.Tier3Cieling, li.StatFloor, li.Financial.StartPurse})
+            Assert.Equal("lhwfighters=0", File.ReadAllText(gAppSettings.FighterDirPath & "LHWS.txt"))
+            For Each strClass As String In gastrWtClassFiles
+                Assert.Empty(ParseClassFileForFighterData(gAppSettings.FighterDirPath & strClass))
+            Next
+
+            Using ff As New frmFighter(li), da As New DialogAnswers()
+                ff.mFormMode = frmFighter.FormMode.Creating
+                ff.Show()
+                ff.txtFName.Text = "Zed"
+                ff.txtLName.Text = "Quill"
+                ff.cmdSave.PerformClick()
+            End Using
+            Assert.Equal("hwfighters=1........Zed Quill___Quill.txt", File.ReadAllText(gAppSettings.FighterDirPath & "HWS.txt"))
         End Using
     End Sub
 

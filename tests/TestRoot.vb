@@ -84,7 +84,11 @@ Friend Class TestRoot
     ''' </summary>
     Public Sub ActivateNewLeague(ByVal Specs As NewLeagueSpecs)
         CreateLeague(Specs)
-        gAppSettings.SimRootPath = gAppSettings.LeaguesDirPath & Specs.Name & ".league"
+        Activate(Specs.Name)
+    End Sub
+
+    Public Sub Activate(ByVal Name As String)
+        gAppSettings.SimRootPath = gAppSettings.LeaguesDirPath & Name & ".league"
         gAppSettings.Save()
     End Sub
 
