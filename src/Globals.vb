@@ -704,7 +704,7 @@ Public Class Globals
           ' In VB "/" is floating-point division, so 2 wins in 11 fights gives about 0.18 and is
           ' flagged, while 4 in 11 gives about 0.36 and is not.
           If (intWins / intTotalFights) < 0.3 Then
-            sbReport.Append(ifdFighter.Name & "||" & strFighterFile & " " & enumTierLevel.ToString & "|low win %, < 30|" & strFighter & Environment.NewLine)
+            sbReport.Append(ifdFighter.Name & "|" & strFighterFile & " " & enumTierLevel.ToString & "|low win %, < 30|" & strFighter & Environment.NewLine)
           End If
         ElseIf intTotalFights > 5 Then
           If intWins = 0 Then

@@ -504,6 +504,8 @@ Public Class frmLeagueManager
         Else
             PrepLVMain(1)
         End If
+        ' A listed weight class is refilled at once in the new order.
+        If lvMain.ContextMenu Is cmnuFighters AndAlso trvFighterMgmt.SelectedNode IsNot Nothing Then PopulateFightersToListMain(CStr(trvFighterMgmt.SelectedNode.Tag))
     End Sub
 
     Private Sub me_treeview_MouseDown(ByVal sender As Object, _
@@ -546,6 +548,7 @@ Public Class frmLeagueManager
                     If lvMain.SelectedItems.Count = 1 Then
                         If MessageBox.Show("Retire fighter: " & lvMain.SelectedItems(0).SubItems(1).Text & " ?", "Retire Fighter", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             RetireFighter(GetWtClassInitialsFromName(trvFighterMgmt.SelectedNode.Text) & ".txt", lvMain.SelectedItems(0).SubItems(1).Text)
+                            PopulateFightersToListMain(CStr(trvFighterMgmt.SelectedNode.Tag))
                         End If
                     End If
                 End If

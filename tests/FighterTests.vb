@@ -24,6 +24,12 @@ Public Class FighterTests
                 Assert.Equal(Color.SaddleBrown, f.lvMain.Items(25).ForeColor)
                 Assert.Equal(Color.DarkSlateBlue, f.lvMain.Items(74).ForeColor)
                 Assert.Same(f.cmnuFighters, f.lvMain.ContextMenu)
+                f.cmnuMainSortByRank.PerformClick()
+                Dim astrShown(74) As String
+                For i As Integer = 0 To 74
+                    astrShown(i) = CStr(f.lvMain.Items(i).Tag) & ".txt"
+                Next
+                Assert.Equal(ParseClassFileForFighterData(gAppSettings.FighterDirPath & "MWS.txt").ToArray(), astrShown)
                 f.Close()
             End Using
         End Using
@@ -139,6 +145,7 @@ Public Class FighterTests
             End Using
             Dim alFighters As ArrayList = GetFighterListAllUnsorted("LHWS.txt")
             Assert.Equal(76, alFighters.Count)
+            Assert.StartsWith("lhwfighters=76........", File.ReadAllText(gAppSettings.FighterDirPath & "LHWS.txt"))
             Dim ifdNew As IntegratedFighterData = CType(alFighters(75), IntegratedFighterData)
             Assert.Equal(TierLevel.Veteran, GetTierFromStatTotal(ifdNew.StatTotal, LeagueInfoNow()))
             Assert.Equal("fighter=" & ifdNew.Name, LoadRawFighterDataFromSimFile(ifdNew.FighterDataFile)(0))
@@ -150,7 +157,19 @@ Public Class FighterTests
         Using tr As New TestRoot(True)
             tr.ActivateNewLeague(TestRoot.DefaultSpecs("Retire"))
             Dim ifd As IntegratedFighterData = CType(GetFighterListAllUnsorted("MWS.txt")(10), IntegratedFighterData)
-            RetireFighter("MWS.txt", ifd.Name)
+            Using f As New frmLeagueManager
+                f.Show()
+                f.trvFighterMgmt.SelectedNode = f.trvFighterMgmt.Nodes(0).Nodes(2)
+                For Each lvi As ListViewItem In f.lvMain.Items
+                    lvi.Selected = CStr(lvi.Tag) = ifd.FighterDataFile
+                Next
+                f.ActiveControl = f.lvMain
+                Using da As New DialogAnswers(DialogAnswers.Press("Yes"))
+                    CallPrivate(f, "tbTool_ButtonClick", f.tbTool, New ToolBarButtonClickEventArgs(f.tbbDelete))
+                End Using
+                Assert.Equal(74, f.lvMain.Items.Count)
+                f.Close()
+            End Using
             Assert.True(File.Exists(gAppSettings.FighterDirPath & "RETIRED\" & ifd.FighterDataFile & ".txt"))
             Assert.True(File.Exists(gAppSettings.FighterDirPath & "RETIRED\" & ifd.FighterDataFile & ".ifd"))
             Assert.False(File.Exists(gAppSettings.FighterDirPath & ifd.FighterDataFile & ".ifd"))

@@ -18,6 +18,7 @@ Public Class MaintenanceTests
             For Each ifd As IntegratedFighterData In New IntegratedFighterData() {ifdChamp, ifdHolder}
                 Dim astrRaw() As String = LoadRawFighterDataFromSimFile(ifd.FighterDataFile)
                 astrRaw(RawData.Age) = "25"
+                If ifd Is ifdHolder Then astrRaw(RawData.Losses) = "11"
                 File.WriteAllText(gAppSettings.FighterDirPath & ifd.FighterDataFile & ".txt", String.Join("........", astrRaw))
             Next
             Dim intBelt As Integer = CInt(300 * New Double() {0.25, 0.5, 1}(GetTierFromStatTotal(ifdChamp.StatTotal, li)))
@@ -25,9 +26,9 @@ Public Class MaintenanceTests
             Using f As New frmLeagueManager
                 f.Show()
                 For Each intQuarter As Integer In New Integer() {4, 5}
-                    Using da As New DialogAnswers(DialogAnswers.Press("OK"))
+                    Using da As New DialogAnswers(DialogAnswers.Press("OK"), DialogAnswers.Press("OK"))
                         CallPrivate(f, "PerformQuarterlyMaintenance")
-                        Assert.Equal("Quarterly Maintenance complete.", da.Messages(0))
+                        Assert.Equal(New String() {"Retirements recommended.", "Quarterly Maintenance complete."}, da.Messages)
                     End Using
                 Next
                 f.Close()
@@ -40,6 +41,8 @@ Public Class MaintenanceTests
             Assert.Equal(ifdHolder.CurrentCash + 300, ifdAfter.CurrentCash)
             Assert.Equal("26", LoadRawFighterDataFromSimFile(ifdHolder.FighterDataFile)(RawData.Age))
             Assert.Equal(6, LoadLeagueInfo(gAppSettings.DataDirPath & "league.info").TotalQuarters)
+            Assert.Equal(ifdHolder.Name & "|HWS.txt " & GetTierFromStatTotal(ifdHolder.StatTotal, li).ToString & "|low win %, < 30|" & ifdHolder.FighterDataFile & ".txt",
+                         File.ReadAllLines(Directory.GetFiles(gAppSettings.DataDirPath, "*_RecRet.txt")(0))(0))
         End Using
     End Sub
 
