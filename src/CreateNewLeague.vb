@@ -361,10 +361,7 @@ newfighter:         Do
 			.WinTypeHistory = GetBlankTypeHistory()
 		End With
 		SaveIntegratedFighterData(intfdNewFighter, gAppSettings.FighterDirPath & intfdNewFighter.FighterDataFile & ".ifd")
-		' The header count goes up by one, as in Create Fighter's save: "fighters=12" becomes 13.
-		intLB = strFileText.IndexOf("fighters=") + "fighters=".Length
-		intCounter = Convert.ToInt32(strFileText.Substring(intLB, strFileText.IndexOf(".", intLB) - intLB))
-		strFileText = strFileText.Replace("fighters=" & intCounter.ToString, "fighters=" & (intCounter + 1).ToString)
+		strFileText = RaiseClassFileCount(strFileText)
 		' The new entry goes at the end; the file is not re-sorted.
 		strFileText = strFileText & "........" & nfdNewFighter.Name & "___" & intfdNewFighter.FighterDataFile & ".txt"
 		' False overwrites the file with the text read earlier plus the new entry.

@@ -718,6 +718,19 @@ Public Class Globals
   End Function
 
   ''' <summary>
+  ''' Raises the "fighters=N" count at the head of a weight class file's text by one. The count
+  ''' runs to the next dot, or to the end of a file with no entries: "fighters=12........"
+  ''' becomes "fighters=13........" and "fighters=0" becomes "fighters=1".
+  ''' </summary>
+  Public Shared Function RaiseClassFileCount(ByVal ClassFileText As String) As String
+    Dim intLoc As Integer = ClassFileText.IndexOf("fighters=") + "fighters=".Length
+    Dim intEnd As Integer = ClassFileText.IndexOf(".", intLoc)
+    If intEnd = -1 Then intEnd = ClassFileText.Length
+    Dim intCount As Integer = Convert.ToInt32(ClassFileText.Substring(intLoc, intEnd - intLoc))
+    Return ClassFileText.Replace("fighters=" & intCount.ToString, "fighters=" & (intCount + 1).ToString)
+  End Function
+
+  ''' <summary>
   ''' Removes one fighter from a weight class file and moves the fighter's sim file and .ifd file
   ''' into the RETIRED folder under the fighter directory. The class file is rewritten before
   ''' either move, so if a move fails the class file has already been updated.

@@ -350,19 +350,13 @@ Partial Public Class frmFighter
         ' The .ifd copy uses the same base name as the .txt file chosen above.
         SaveIntegratedFighterData(fi, gAppSettings.FighterDirPath & fi.FighterDataFile & ".ifd")
 
-        Dim FightersListFilePath As String, FightersListFileText As String, TotalFightersString As Integer, DotLoc As Integer, NumberOfFighters As Integer, ReWriteString As String
+        Dim FightersListFilePath As String, FightersListFileText As String, ReWriteString As String
         FightersListFilePath = gAppSettings.FighterDirPath & GetWtClassInitialsFromName(cboWtClass.Text) & ".txt"
         sr = New StreamReader(FightersListFilePath)
         FightersListFileText = sr.ReadToEnd
         sr.Close()
 
-        ' The list file must hold "fighters=" followed by the count and a dot or the end of the
-        ' file. For example, "fighters=12........" is read as 12 and rewritten as 13.
-        TotalFightersString = FightersListFileText.IndexOf("fighters=") + "fighters=".Length
-        DotLoc = FightersListFileText.IndexOf(".", TotalFightersString)
-        If DotLoc = -1 Then DotLoc = FightersListFileText.Length
-        NumberOfFighters = Convert.ToInt32(FightersListFileText.Substring(TotalFightersString, (DotLoc - TotalFightersString)))
-        FightersListFileText = FightersListFileText.Replace("fighters=" & NumberOfFighters.ToString, "fighters=" & (NumberOfFighters + 1).ToString)
+        FightersListFileText = RaiseClassFileCount(FightersListFileText)
         ' The new entry is appended as name___file.txt after the same eight-dot separator, so the
         ' count and the entries grow together.
         ReWriteString = FightersListFileText & "........" & fi.Name & "___" & fi.FighterDataFile & ".txt"

@@ -3,7 +3,7 @@ Public Class FighterTests
         Return LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
     End Function
 
-    Private Shared Function FighterForm(ByVal Mode As frmFighter.FormMode, ByVal IFD As IntegratedFighterData) As frmFighter
+    Friend Shared Function FighterForm(ByVal Mode As frmFighter.FormMode, ByVal IFD As IntegratedFighterData) As frmFighter
         Dim f As New frmFighter(LeagueInfoNow())
         f.mFormMode = Mode
         f.mifdLoad = IFD

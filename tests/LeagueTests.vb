@@ -77,9 +77,7 @@ Public Class LeagueTests
                 Assert.Empty(ParseClassFileForFighterData(gAppSettings.FighterDirPath & strClass))
             Next
 
-            Using ff As New frmFighter(li), da As New DialogAnswers()
-                ff.mFormMode = frmFighter.FormMode.Creating
-                ff.Show()
+            Using ff As frmFighter = FighterTests.FighterForm(frmFighter.FormMode.Creating, Nothing), da As New DialogAnswers()
                 ff.txtFName.Text = "Zed"
                 ff.txtLName.Text = "Quill"
                 ff.cmdSave.PerformClick()
