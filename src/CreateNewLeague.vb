@@ -89,7 +89,8 @@ Class CreateNewLeague
                     Dim intFightersCreated As Integer = 0
 
 ' When the class file holds fewer fighters than the quota, the outer loop walks it again and
-' reuses the same fighters as templates until the quota is reached.
+' reuses the same fighters as templates until the quota is reached. When it holds none, the
+' class is written empty.
 newfighter:         Do
                         For Each strNewFighterInfo As String In alCurrentWtClass
                             nfd = PopulateNewFighterFromExisting(strNewFighterInfo)
@@ -224,7 +225,7 @@ newfighter:         Do
                             intTotalCansForClass += 1
                             If intTotalCansForClass = gmintMaxCansPerClass Then Exit For
                         Next 'fighter in class file
-                    Loop While intTotalCansForClass <> gmintMaxCansPerClass
+                    Loop While intTotalCansForClass <> gmintMaxCansPerClass AndAlso alCurrentWtClass.Count > 0
                     RaiseEvent Progress("Creating class file", 0)
                     ' The class file is the class name, "fighters=", the entry count and then the
                     ' sorted entries, with no separator between entries beyond their own prefix.

@@ -302,6 +302,10 @@ Partial Public Class frmLeagueEdit
     ''' Cancel becomes Close.
     ''' </summary>
     Private Sub CreationComplete() Handles clCreator.Complete
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf CreationComplete))
+            Exit Sub
+        End If
         Me.frmNewProgress.EnableClose()
         Me.cmdCancel.Text = "&Close"
         Me.cmdOK.Enabled = False

@@ -73,13 +73,17 @@ Friend Module PrivateAccess
 
     ''' <summary>
     ''' Waits for the worker thread a form keeps in a private field while the form's own thread
-    ''' answers the calls the worker hands it.
+    ''' answers the calls the worker hands it. A worker still running after a minute is aborted and
+    ''' fails the test, so the run does not hang.
     ''' </summary>
     Public Sub WaitForThread(ByVal Target As Object, ByVal FieldName As String)
         Dim t As Threading.Thread = CType(Target.GetType().GetField(FieldName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Target), Threading.Thread)
+        Dim dtLimit As Date = Now.AddMinutes(1)
         While t.IsAlive
+            If Now > dtLimit Then t.Abort()
             Application.DoEvents()
         End While
         Application.DoEvents()
+        Assert.True(Now <= dtLimit, FieldName & " did not end.")
     End Sub
 End Module

@@ -83,6 +83,15 @@ Public Class LeagueTests
                 ff.cmdSave.PerformClick()
             End Using
             Assert.Equal("hwfighters=1........Zed Quill___Quill.txt", File.ReadAllText(gAppSettings.FighterDirPath & "HWS.txt"))
+
+            Using fRobo As New frmLeagueEdit(frmLeagueEdit.FormType.Create)
+                fRobo.Show()
+                fRobo.txtName.Text = "Robo"
+                fRobo.cmdOK.PerformClick()
+                WaitForThread(fRobo, "tCreationThread")
+            End Using
+            Assert.StartsWith("hwfighters=75........", File.ReadAllText(gAppSettings.LeaguesDirPath & "Robo.league\FIGHTER\HWS.txt"))
+            Assert.Equal("lhwfighters=0", File.ReadAllText(gAppSettings.LeaguesDirPath & "Robo.league\FIGHTER\LHWS.txt"))
         End Using
     End Sub
 
