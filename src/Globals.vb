@@ -371,7 +371,7 @@ Public Class Globals
     Dim arrSeparators(0) As Char
 
     arrSeparators(0) = Convert.ToChar(32)
-    arrStringFirstNames = strName.Split(arrSeparators)
+    arrStringFirstNames = strName.Split(arrSeparators, StringSplitOptions.RemoveEmptyEntries)
     NameSR.Close()
 
     ' Randomize reseeds from the system timer on every call.
@@ -554,14 +554,16 @@ Public Class Globals
         For intX = 0 To 2
           ListToProcess(intX).Sort(objFighterRankComparer)
         Next
-
-        ' Counting down from 2 relies on TierLevel.Elite being 2.
-        For intX = 2 To 0 Step -1
-          ListToReturn.AddRange(ListToProcess(intX))
-        Next
       Else
         ListToReturn.Sort(objFighterRankComparer)
       End If
+    End If
+
+    If GroupByTier Then
+      ' Counting down from 2 relies on TierLevel.Elite being 2.
+      For intX = 2 To 0 Step -1
+        ListToReturn.AddRange(ListToProcess(intX))
+      Next
     End If
 
     Return ListToReturn
@@ -867,20 +869,29 @@ Public Class Globals
       ' league.info is read from disk on every comparison, so a single sort reads it many times.
       ObjLeagueInfo = Globals.LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
 
-      ' The tier comes from x's StatTotal only, and that tier's record is read for both
-      ' fighters. Lists from GetFighterListTieredUnsorted hold a single tier each, so both
-      ' fighters share the tier there.
+      ' Each fighter's record is the one for the tier his own StatTotal falls in. Lists from
+      ' GetFighterListTieredUnsorted hold a single tier each, so both fighters share the tier
+      ' there.
       Select Case Globals.GetTierFromStatTotal(ifdX.StatTotal, ObjLeagueInfo)
         Case Globals.TierLevel.Newcomer
           x2TierRec = ifdX.T1Record
-          y2TierRec = ifdY.T1Record
 
         Case Globals.TierLevel.Veteran
           x2TierRec = ifdX.T2Record
-          y2TierRec = ifdY.T2Record
 
         Case Globals.TierLevel.Elite
           x2TierRec = ifdX.T3Record
+
+      End Select
+
+      Select Case Globals.GetTierFromStatTotal(ifdY.StatTotal, ObjLeagueInfo)
+        Case Globals.TierLevel.Newcomer
+          y2TierRec = ifdY.T1Record
+
+        Case Globals.TierLevel.Veteran
+          y2TierRec = ifdY.T2Record
+
+        Case Globals.TierLevel.Elite
           y2TierRec = ifdY.T3Record
 
       End Select
@@ -1682,10 +1693,10 @@ Public Class Globals
         ds.Tables.Add(dtFonts)
 
         ' Only the first injury row is written. Clone copies the columns without rows, and
-        ' ImportRow adds that single row.
+        ' ImportRow adds that single row when there is one.
         Dim dtInjuries As DataTable = Me.Injuries.Clone()
 
-        dtInjuries.ImportRow(Me.Injuries.Rows(0))
+        If Me.Injuries.Rows.Count > 0 Then dtInjuries.ImportRow(Me.Injuries.Rows(0))
         ds.Tables.Add(dtInjuries)
         ' WriteXml overwrites the file, and the DataSet name "Options" becomes the root element.
         ds.WriteXml(Globals.gstrEXEPath & "options.config")

@@ -758,16 +758,15 @@ Public Class frmEvent
                 Next
 
                 Dim i As Integer
-                ' Each group writes the same fixed files in DataDirPath and overwrites the
-                ' previous group's. Hashtable key order is not defined, so which group runs last
-                ' is not fixed.
+                ' The simulator reads one set of fixed files in DataDirPath, so they are written
+                ' once for the whole card, and the groups follow.
+                RaiseEvent Progress("Building files.", 0)
+                CreateSimRequiredFiles(malCard)
                 For Each i In ht.Keys
                     RaiseEvent Progress("Processing " & i.ToString & " round fights.", 0)
 
                     tempAL = CType(ht.Item(i), ArrayList)
 
-                    RaiseEvent Progress("Building files.", 0)
-                    CreateSimRequiredFiles(tempAL)
                     ' Runs after the card files exist, and only rewrites the fighters' .txt files,
                     ' which CARD.txt names by file.
                     CheckForStrategyChange(tempAL)
@@ -2197,21 +2196,24 @@ Public Class frmEvent
                     Dim strEventInfo As String = ""
                     ' Both UpdateIFD calls run while the titles still hold their pre-fight values,
                     ' because UpdateIFD writes "WINS BELT" or "LOSES BELT" from them; the belt
-                    ' only moves in the block below. The loser gets the rank difference with its
-                    ' sign flipped.
+                    ' only moves in the block below. RankDifference is fighter one's rank minus
+                    ' fighter two's, so it is turned to the winner's rank minus the loser's, and
+                    ' the loser gets it with its sign flipped.
+                    Dim intRankDiff As Integer = muMatch.RankDifference
+                    If ifdWinner Is muMatch.FighterTwo Then intRankDiff *= -1
                     UpdateIFD(ifdWinner, er.Summary, True, _
-                        muMatch.RankDifference, muMatch.TitleFight, eiTemp.EventName & CStr(eiTemp.EventNumber))
+                        intRankDiff, muMatch.TitleFight, eiTemp.EventName & CStr(eiTemp.EventNumber))
                     UpdateIFD(ifdLoser, er.Summary, False, _
-                        muMatch.RankDifference * -1, muMatch.TitleFight, eiTemp.EventName & CStr(eiTemp.EventNumber))
+                        intRankDiff * -1, muMatch.TitleFight, eiTemp.EventName & CStr(eiTemp.EventNumber))
 
                     'Ok - we just updated the IFD info...  now lets figure out if anything happened... 
                     If muMatch.TitleFight Then
                         ' An empty winner title in a title fight means the challenger won, so the
-                        ' loser's title string moves across.
+                        ' loser's title string moves across. A draw leaves the belt where it is.
                         If ifdWinner.Title.Length > 0 Then
                             'Champ defended the title...
                             strEventInfo = gcLF & ifdWinner.Name & " defends the title!!!!" & gcCaret & 5
-                        Else
+                        ElseIf Not er.Summary.WasADraw Then
                             'Challenger won. . . 
                             ifdWinner.Title = ifdLoser.Title
                             ifdLoser.Title = ""
@@ -2524,12 +2526,12 @@ Public Class frmEvent
                 strNotes = mLI.LeagueAge & " - "
                 If TitleFight Then
                     If Winner Then
-                        If ifdUpdate.Title.Length = 0 Then
+                        If ifdUpdate.Title.Length = 0 AndAlso Not FightResult.WasADraw Then
                             'let the notes section reflect wining the title
                             strNotes &= "WINS BELT"
                         End If
                     Else
-                        If ifdUpdate.Title.Length > 0 Then
+                        If ifdUpdate.Title.Length > 0 AndAlso Not FightResult.WasADraw Then
                             strNotes &= "LOSES BELT"
                         End If
                     End If
@@ -2569,8 +2571,8 @@ Public Class frmEvent
                             .StarPoints += mLI.SP.WinTKO
                     End Select
 
-                    ' The winner receives the matchup's RankDifference as given, so with a span of
-                    ' 3 a difference of 5 earns WinOverHigher.
+                    ' The winner receives his rank minus the loser's, so with a span of 3 a win
+                    ' over a fighter ranked 5 places higher earns WinOverHigher.
                     If RankDifference > mLI.SP.EquivalentSkillRankSpan Then
                         .StarPoints += mLI.SP.WinOverHigher
                     End If

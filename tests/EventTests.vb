@@ -110,6 +110,7 @@ Public Class EventTests
                 fe.cmdAddFight.PerformClick()
                 fe.lvFighter1.Items(0).Selected = True
                 fe.lvFighter2.Items(6).Selected = True
+                fe.txtNumRounds.Text = "5"
                 fe.cmdAddFight.PerformClick()
                 Assert.Equal(2, fe.lstCard.Items.Count)
                 Assert.EndsWith("**TITLE FIGHT**  ", CStr(fe.lstCard.Items(0)))
@@ -153,7 +154,10 @@ Public Class EventTests
                 Dim ifdOne As IntegratedFighterData = LoadIfd(ifdChamp)
                 Dim ifdTwo As IntegratedFighterData = LoadIfd(CType(alFighters(intSeed), IntegratedFighterData))
                 If ifdOne.Title.Length = 0 Then ifdOne = LoadIfd(CType(alFighters(intSeed + 30), IntegratedFighterData))
-                Dim fr As FinalResults = SimEventDriver.RunEvent("Belt", intSeed, New ArrayList(New Object() {MatchUpOf(LoadIfd(ifdOne), LoadIfd(ifdTwo), True)}), intSeed)(0)
+                ' Fighter one is listed six places below fighter two.
+                Dim mu As MatchUp = MatchUpOf(LoadIfd(ifdOne), LoadIfd(ifdTwo), True)
+                mu.RankDifference = 6
+                Dim fr As FinalResults = SimEventDriver.RunEvent("Belt", intSeed, New ArrayList(New Object() {mu}), intSeed)(0)
                 Dim ifdWinner, ifdLoser As IntegratedFighterData
                 If fr.Summary.Winner = ifdOne.Name Then
                     ifdWinner = ifdOne : ifdLoser = ifdTwo
@@ -171,13 +175,48 @@ Public Class EventTests
                 Assert.Equal(ifdLoser.Losses + 1, ifdLoserAfter.Losses)
                 Assert.Equal(ifdWinner.CurrentCash + 2 * ifdWinner.EventPurse, ifdWinnerAfter.CurrentCash)
                 Assert.Equal(ifdLoser.CareerEarnings + ifdLoser.EventPurse, ifdLoserAfter.CareerEarnings)
-                Assert.True(ifdWinnerAfter.StarPoints > ifdWinner.StarPoints)
+                Dim dblWinPoints As Double
+                Select Case fr.Summary.FightFinishType
+                    Case FinishType.Decision : dblWinPoints = li.SP.WinDecision
+                    Case FinishType.KO : dblWinPoints = li.SP.WinKO
+                    Case FinishType.Submission : dblWinPoints = li.SP.WinSub
+                    Case FinishType.TKO : dblWinPoints = li.SP.WinTKO
+                End Select
+                ' Only a win over the higher-ranked fighter earns WinOverHigher; the title adds 1.
+                If Not bMoved Then dblWinPoints += li.SP.WinOverHigher
+                Assert.Equal(ifdWinner.StarPoints + dblWinPoints + 1, ifdWinnerAfter.StarPoints, 5)
                 Assert.StartsWith("W|" & ifdLoser.Name & "|", LastFight(ifdWinnerAfter))
                 Assert.Equal(ifdWinnerAfter.FightHistory, LoadRawFighterDataFromSimFile(ifdWinner.FighterDataFile)(RawData.FightHistory))
                 Assert.StartsWith("L|" & ifdWinner.Name & "|", LastFight(ifdLoserAfter))
                 Assert.Contains(If(bMoved, "WINS THE TITLE!!!!!", "defends the title!!!!"), fr.ResultsText)
             Loop
             Assert.True(bMoved)
+
+            ' A drawn title fight leaves the belt with the champion, listed second here.
+            Dim ifdHolder As IntegratedFighterData = CType(alFighters(70), IntegratedFighterData)
+            ifdHolder.Title = "Welterweight Champion"
+            SaveIntegratedFighterData(ifdHolder, gAppSettings.FighterDirPath & ifdHolder.FighterDataFile & ".ifd")
+            Dim ifdChallenger As IntegratedFighterData = LoadIfd(CType(alFighters(71), IntegratedFighterData))
+            Dim se As New SimEventDriver("Draw", 1, "", New ArrayList(New Object() {MatchUpOf(ifdChallenger, ifdHolder, True)}))
+            se.CreateCardFiles()
+            Dim strStats As String = " STRIKES SCORED 0 OF 0 (0%)STRIKING AVERAGE DAMAGE 0 TAKEDOWNS SCORED 0 OF 0 (0%)TAKEDOWN AVERAGE DAMAGE 0 GRAPPLING ATTACKS SCORED 0 OF 0 (0%)GRAPPLING AVERAGE DAMAGE 0 SUBMISSION ATTEMPTS 0"
+            Dim alReview As New ArrayList(New String() {"ROUND 1 STARTS", ifdChallenger.Name & " MISSES WITH A JAB!", "THE MATCH HAS TO GO TO THE JUDGES", "THE JUDGES TALLY THEIR SCORE CARDS"})
+            For j As Integer = 1 To 3
+                alReview.AddRange(New String() {"JUDGE " & j & " SCORES IT FOR A DRAW!", ifdChallenger.Name, "29", ifdHolder.Name, "29", "10 - 99 - 1010 - 10"})
+            Next
+            alReview.Add("THE MATCH IS A DRAW!")
+            alReview.Add("STATS FOR " & ifdChallenger.Name & strStats & " STATS FOR " & ifdHolder.Name & strStats)
+            File.WriteAllText(gAppSettings.DataDirPath & "REVIEW.txt", "review=" & String.Join(".........", CType(alReview.ToArray(GetType(String)), String())))
+            For Each ifd As IntegratedFighterData In New IntegratedFighterData() {ifdChallenger, ifdHolder}
+                Dim astrRaw() As String = LoadRawFighterDataFromSimFile(ifd.FighterDataFile)
+                astrRaw(RawData.FightHistory) &= ifdChallenger.Name & " AND " & ifdHolder.Name & " FIGHT TO A DRAW AFTER 3 ROUNDS___"
+                File.WriteAllText(gAppSettings.FighterDirPath & ifd.FighterDataFile & ".txt", String.Join("........", astrRaw))
+            Next
+            se.ProcessTheResultsFiles()
+            Assert.Equal("Welterweight Champion", LoadIfd(ifdHolder).Title)
+            Assert.Equal("", LoadIfd(ifdChallenger).Title)
+            Assert.DoesNotContain("WINS BELT", LastFight(LoadIfd(ifdChallenger)))
+            Assert.DoesNotContain("LOSES BELT", LastFight(LoadIfd(ifdHolder)))
         End Using
     End Sub
 End Class

@@ -30,6 +30,9 @@ Public Class FighterTests
                     astrShown(i) = CStr(f.lvMain.Items(i).Tag) & ".txt"
                 Next
                 Assert.Equal(ParseClassFileForFighterData(gAppSettings.FighterDirPath & "MWS.txt").ToArray(), astrShown)
+                Dim alGrouped As ArrayList = GetSortedFighterList("MWS.txt", False, True)
+                Assert.Equal(75, alGrouped.Count)
+                Assert.Equal(TierLevel.Elite, GetTierFromStatTotal(CType(alGrouped(0), IntegratedFighterData).StatTotal, LeagueInfoNow()))
                 f.Close()
             End Using
         End Using
@@ -113,11 +116,16 @@ Public Class FighterTests
     Public Sub CreatingAFighterWritesItsFilesAndClassEntryButNotWithBlankNames()
         Using tr As New TestRoot(True)
             tr.ActivateNewLeague(TestRoot.DefaultSpecs("Make"))
+            File.WriteAllText(gstrEXEPath & "NameFiles\EMN.txt", "ANN" & Space(20) & "BOB")
             Using f As frmFighter = FighterForm(frmFighter.FormMode.Creating, Nothing), da As New DialogAnswers()
                 Assert.EndsWith("- 31 points left", f.Text)
                 f.cmdSave.PerformClick()
                 Application.DoEvents()
                 Assert.Equal("First name cannot be blank." & Environment.NewLine & "Last name cannot be blank." & Environment.NewLine, da.Messages(0))
+                For i As Integer = 1 To 3
+                    f.cmdRandomFName.PerformClick()
+                    Assert.Contains(f.txtFName.Text, New String() {"Ann", "Bob"})
+                Next
                 f.txtFName.Text = "Zed"
                 f.txtLName.Text = "Quill"
                 f.cmdSave.PerformClick()

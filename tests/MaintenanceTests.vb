@@ -69,6 +69,9 @@ Public Class MaintenanceTests
     <Fact>
     Public Sub OptionsShowAndSaveTheRoundLengthAndRefuseARootWithoutSimFolders()
         Using tr As New TestRoot(True)
+            ' An options file without injury settings still saves.
+            Dim strOptions As String = gstrEXEPath & "options.config"
+            File.WriteAllText(strOptions, Text.RegularExpressions.Regex.Replace(File.ReadAllText(strOptions), "<InjuryInfo>[\s\S]*</InjuryInfo>", ""))
             Using f As New frmOptions
                 f.Show()
                 Assert.Equal(5D, f.nudRndLength.Value)
@@ -80,7 +83,11 @@ Public Class MaintenanceTests
                 Assert.Equal("", f.txtSimRootPath.Text)
                 f.txtSimRootPath.Text = tr.Path & "root"
                 f.nudRndLength.Value = 3
-                f.cmdOK.PerformClick()
+                Using da As New DialogAnswers()
+                    f.cmdOK.PerformClick()
+                    Application.DoEvents()
+                    Assert.Empty(da.Messages)
+                End Using
             End Using
             Dim ufc As New FightFormatOptions.UFCOptions
             ufc.Load()

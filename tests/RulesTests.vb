@@ -50,6 +50,12 @@ Public Class RulesTests
             Assert.Equal(1, c.Compare(Fighter("", 3, 1, 2, 1), Fighter("", 3, 1, 0, 1)))
             Assert.Equal(-1, c.Compare(Fighter("", 3, 1, 0, 50), Fighter("", 3, 1, 0, 40)))
             Assert.Equal(0, c.Compare(Fighter("", 3, 1, 0, 50), Fighter("", 3, 1, 0, 50)))
+            ' Across tiers each fighter is ranked by the record of his own tier.
+            Dim ifdNewcomer As IntegratedFighterData = Fighter("", 3, 0, 0, 1)
+            Dim ifdElite As IntegratedFighterData = Fighter("", 0, 0, 0, 200)
+            ifdElite.T3Record.Wins = 1
+            Assert.Equal(-1, c.Compare(ifdNewcomer, ifdElite))
+            Assert.Equal(1, c.Compare(ifdElite, ifdNewcomer))
         End Using
     End Sub
 
