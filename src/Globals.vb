@@ -1066,11 +1066,11 @@ Public Class Globals
       Dim settingsToReturn As New AppSettings()
 
       If System.IO.File.Exists(Globals.gstrEXEPath & "appsettings.config") Then
-        Dim srReader As New System.IO.StreamReader(Globals.gstrEXEPath & "appsettings.config")
-        Dim xmlLoader As New System.Xml.Serialization.XmlSerializer(settingsToReturn.GetType())
+        Using srReader As New System.IO.StreamReader(Globals.gstrEXEPath & "appsettings.config")
+          Dim xmlLoader As New System.Xml.Serialization.XmlSerializer(settingsToReturn.GetType())
 
-        settingsToReturn = CType(xmlLoader.Deserialize(srReader), AppSettings)
-        srReader.Close()
+          settingsToReturn = CType(xmlLoader.Deserialize(srReader), AppSettings)
+        End Using
       End If
 
       Return settingsToReturn

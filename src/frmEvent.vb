@@ -832,14 +832,15 @@ Public Class frmEvent
             arPrimary = CType(alFighterRank(0), AbilityRanking)
             arOpp = CType(htOpponent.Item(arPrimary.Ability), AbilityRanking)
             ' A smaller LetterRank is the better grade (see the clinch cases below), so a negative
-            ' difference is an edge. iDiff stays the top ability's difference, and the last of
-            ' abilities 1 to 3 that beats it wins: differences 0, -2, -1, 1 pick ability 2, not 1.
+            ' difference is an edge. iDiff keeps the biggest edge so far, and the first ability
+            ' with it wins: differences 0, -2, -1, 1 pick ability 1.
             iDiff = arPrimary.LetterRank - arOpp.LetterRank
             For i = 1 To 3
                 arPrimary = CType(alFighterRank(i), AbilityRanking)
                 arOpp = CType(htOpponent.Item(arPrimary.Ability), AbilityRanking)
                 If (arPrimary.LetterRank - arOpp.LetterRank) < iDiff Then
                     intProfTalent = i
+                    iDiff = arPrimary.LetterRank - arOpp.LetterRank
                 End If
             Next
             arPrimary = CType(alFighterRank(intProfTalent), AbilityRanking)
@@ -1887,6 +1888,7 @@ Public Class frmEvent
                 Return vrTemp
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Throw
             End Try
             Return Nothing
         End Function

@@ -90,7 +90,7 @@ Partial Public Class frmLeagueEdit
                 System.Windows.Forms.MessageBox.Show("A league with this name already exists.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.txtName.Focus()
                 Exit Sub
-            ElseIf Me.mintStatTier(2) < 100 Then
+            ElseIf Me.mintStatTier(2) < 100 OrElse Me.mintStatTier(2) > 175 Then
                 System.Windows.Forms.MessageBox.Show("Stat Cap must be between 100 and 175.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
