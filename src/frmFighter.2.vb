@@ -37,7 +37,7 @@ Partial Public Class frmFighter
 		' is why txtOtherCost is reset to "0" afterward. The level stays disabled for single-stat
 		' training unless chkFocus enables it.
 		nudCoachLevel.Value = 6
-		nudCoachLevel.Enabled = False
+		nudCoachLevel.Enabled = chkFocus.Checked
 
 		' While bLoading is True, the improvement handlers skip cost math during the resets below,
 		' but they still call TotalTrainingCosts.
@@ -51,7 +51,7 @@ Partial Public Class frmFighter
 		lblCurVal3.Text = ""
 
 		nudIm1.Value = 0
-		nudIm1.Maximum = 1
+		nudIm1.Maximum = If(chkFocus.Checked, 2, 1)
 		nudIm2.Value = 0
 		nudIm2.Maximum = 1
 		nudIm2.Enabled = False
@@ -393,12 +393,13 @@ Partial Public Class frmFighter
 
 	Private Sub chkFocus_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFocus.CheckedChanged
 
-		' Focus lets stat 1 rise by 2 instead of 1 and unlocks the coach level.
+		' Focus lets stat 1 rise by 2 instead of 1 and unlocks the coach level, which a course of
+		' several stats keeps unlocked.
 		If chkFocus.Checked = True Then
 			nudCoachLevel.Enabled = True
 			nudIm1.Maximum = 2
 		Else
-			nudCoachLevel.Enabled = False
+			nudCoachLevel.Enabled = nudIm2.Enabled
 			nudIm1.Maximum = 1
 		End If
 

@@ -42,7 +42,11 @@ Partial Public Class frmFighter
         End Try
     End Sub
     Private Sub txtOtherCost_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOtherCost.TextChanged
-        Call TotalTrainingCosts()
+        Try
+            Call TotalTrainingCosts()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
     Private Sub me_nud_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudHt.ValueChanged, nudWt.ValueChanged, nudConditioning.ValueChanged, nudEfficiency.ValueChanged, nudStrength.ValueChanged, nudSpeed.ValueChanged, nudAggressiveness.ValueChanged, nudPunching.ValueChanged, nudKicking.ValueChanged, nudClinching.ValueChanged, nudTakedowns.ValueChanged, nudSprawl.ValueChanged, nudGroundPos.ValueChanged, nudGroundStrike.ValueChanged, nudSubs.ValueChanged, nudKillerInstinct.ValueChanged, nudIntelligence.ValueChanged, nudToughness.ValueChanged, nudHeart.ValueChanged
         Call CalculatePointsLeft()

@@ -45,7 +45,7 @@ Public Class frmOptions
 
         'Load tab options
         txtSimRootPath.Text = gAppSettings.SimRootPath
-        lblViewerBGDisplay.BackColor = Color.FromName(gAppSettings.ViewerBackColor)
+        lblViewerBGDisplay.BackColor = ColorTranslator.FromHtml(gAppSettings.ViewerBackColor)
 
         'Set starting focus and control
         Me.lstFonts.SelectedIndex = 0
@@ -503,9 +503,9 @@ Public Class frmOptions
         If _dlg.ShowDialog(Me) = DialogResult.OK Then
             lblViewerBGDisplay.BackColor = _dlg.Color
             ' The colour is written to the settings as soon as it is picked, so Cancel does not
-            ' undo it. Its name is stored, and the load turns that name back into a colour with
-            ' Color.FromName.
-            gAppSettings.ViewerBackColor = _dlg.Color.Name
+            ' undo it. Its HTML name or #RRGGBB value is stored, and the load turns that back into
+            ' a colour with ColorTranslator.FromHtml.
+            gAppSettings.ViewerBackColor = ColorTranslator.ToHtml(_dlg.Color)
         End If
 
     End Sub

@@ -31,8 +31,8 @@ Public Class frmViewer
     Private Sub frmViewer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         '** Procedure: Private Form Activated
         '** Description: Fix to Back Color of RichTextBox not being dynamically set.
-        If Not rtbView.BackColor.Equals(Color.FromName(gAppSettings.ViewerBackColor)) Then
-            rtbView.BackColor = Color.FromName(gAppSettings.ViewerBackColor)
+        If Not rtbView.BackColor.Equals(ColorTranslator.FromHtml(gAppSettings.ViewerBackColor)) Then
+            rtbView.BackColor = ColorTranslator.FromHtml(gAppSettings.ViewerBackColor)
         End If
     End Sub
 
@@ -54,7 +54,7 @@ Public Class frmViewer
         If intInterval > 0 Then
             tmrFight.Interval = intInterval
         End If
-        rtbView.BackColor = Color.FromName(gAppSettings.ViewerBackColor)
+        rtbView.BackColor = ColorTranslator.FromHtml(gAppSettings.ViewerBackColor)
     End Sub
 
     Private Sub cmdNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNext.Click
@@ -67,7 +67,8 @@ Public Class frmViewer
     Private Sub cmdPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPause.Click
         '** Procedure: cmdPause_Click
         '** Description: Handles toggling the timer on and off as well as changes the button text accordingly.
-        TimerToggle(Not tmrFight.Enabled)
+        ' A finished or unloaded fight has no line left to show, so the timer stays off.
+        TimerToggle(Not tmrFight.Enabled AndAlso mintCurDisplayLine < malFight.Count)
     End Sub
 
     Private Sub cmdPrev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrev.Click
@@ -120,7 +121,7 @@ Public Class frmViewer
                         Else
                             ' If the user declines the restart, the timer goes back to the state
                             ' it had before the prompt.
-                            tmrFight.Enabled = blnTimerState
+                            TimerToggle(blnTimerState)
                         End If
                         ' From here on, ticks use the 1 ms interval until the fight ends.
                         mblnRealTime = False

@@ -43,6 +43,17 @@ Public Class EventTests
                                                        CallPrivate(v, "tmrFight_Tick", Nothing, EventArgs.Empty)
                                                    Next
                                                    astrSeen.Add(v.lblRound.Text & "|" & v.lblClock.Text & "|" & v.rtbView.Lines(0))
+                                                   ' Declining a restart lets the fight run on, and
+                                                   ' Start after its last line leaves it stopped.
+                                                   Using daRestart As New DialogAnswers(DialogAnswers.Press("No"))
+                                                       CallPrivate(v, "tbMain_ButtonClick", v.tbMain, New ToolBarButtonClickEventArgs(v.tbbStartFight))
+                                                   End Using
+                                                   astrSeen.Add(v.cmdPause.Text)
+                                                   Do While v.tmrFight.Enabled
+                                                       CallPrivate(v, "tmrFight_Tick", Nothing, EventArgs.Empty)
+                                                   Loop
+                                                   v.cmdPause.PerformClick()
+                                                   astrSeen.Add(v.cmdPause.Text)
                                                    v.cmdNext.PerformClick()
                                                    astrSeen.Add(v.lblCurrentFight.Text)
                                                    v.Close()
@@ -53,7 +64,7 @@ Public Class EventTests
                 Assert.Equal("1 of 2|" & frResults(0).Fighter1.Name, astrSeen(0))
                 Assert.Matches("^Round 1\|\d\d : \d\d\|ROUND 1 STARTS$", CStr(astrSeen(1)))
                 Assert.DoesNotMatch("00 : 00", CStr(astrSeen(1)))
-                Assert.Equal("2 of 2", astrSeen(2))
+                Assert.Equal(New Object() {"Pause", "Start", "2 of 2"}, astrSeen.GetRange(2, 3).ToArray())
 
                 m.trvFighterMgmt.SelectedNode = m.trvFighterMgmt.Nodes(1)
                 m.trvFighterMgmt.SelectedNode = tnEvent

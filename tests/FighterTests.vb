@@ -78,11 +78,24 @@ Public Class FighterTests
 
             ifd.CurrentCash = intCost - 1
             Using f As frmFighter = FighterForm(frmFighter.FormMode.Training, ifd), da As New DialogAnswers()
+                ' Focus keeps its raised maximum and coach level across courses, and a course of
+                ' several stats keeps the coach level when focus is taken off.
+                f.cboTrain.SelectedItem = "Toughness"
+                f.chkFocus.Checked = True
+                f.cboTrain.SelectedItem = "Heart"
+                Assert.True(f.nudCoachLevel.Enabled)
+                Assert.Equal(2D, f.nudIm1.Maximum)
+                f.cboTrain.SelectedItem = "Boxing"
+                f.chkFocus.Checked = False
+                Assert.True(f.nudCoachLevel.Enabled)
+                f.txtOtherCost.Text = "x"
+                Application.DoEvents()
+                Assert.Equal(1, da.Messages.Count)
                 f.cboTrain.SelectedItem = "Heart"
                 f.nudIm1.Value = 0.5D
                 f.cmdSave.PerformClick()
                 Application.DoEvents()
-                Assert.Equal("Cost of training exceeds available funds." & Environment.NewLine, da.Messages(0))
+                Assert.Equal("Cost of training exceeds available funds." & Environment.NewLine, da.Messages(1))
             End Using
             Assert.Equal(dblHeart, LoadIntegratedFighterData(strIfd).Heart)
 

@@ -83,6 +83,10 @@ Public Class MaintenanceTests
                 Assert.Equal("", f.txtSimRootPath.Text)
                 f.txtSimRootPath.Text = tr.Path & "root"
                 f.nudRndLength.Value = 3
+                f.lblViewerBGDisplay.BackColor = Color.FromArgb(255, 128, 128)
+                Using da As New DialogAnswers(DialogAnswers.Press("OK"))
+                    CallPrivate(f, "cmdViewerBG_Click", Nothing, EventArgs.Empty)
+                End Using
                 Using da As New DialogAnswers()
                     f.cmdOK.PerformClick()
                     Application.DoEvents()
@@ -93,6 +97,10 @@ Public Class MaintenanceTests
             ufc.Load()
             Assert.Equal(3, ufc.RoundLength)
             Assert.Equal(tr.Path & "root\", AppSettings.Load().SimRootPath)
+            Using f As New frmOptions
+                f.Show()
+                Assert.Equal(Color.FromArgb(255, 128, 128).ToArgb(), f.lblViewerBGDisplay.BackColor.ToArgb())
+            End Using
         End Using
     End Sub
 End Class
