@@ -233,6 +233,7 @@ Public Class frmLeagueManager
                 End If
             End With
             If MessageBox.Show("Create new " & Tier.ToString & " fighter in " & WtClass & "?", "New Fighter", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+                Cursor = Cursors.WaitCursor
                 Dim nls As New NewLeagueSpecs
                 nls.AutoTrainDefault = True
                 nls.RandomCaps = True
@@ -241,7 +242,6 @@ Public Class frmLeagueManager
                 MessageBox.Show("Fighter added.")
             End If
             PopulateFightersToListMain(CStr(trvFighterMgmt.SelectedNode.Tag))
-            Cursor = Cursors.WaitCursor
         Catch errGeneric As Exception
             MessageBox.Show(errGeneric.Message)
         Finally
@@ -560,6 +560,7 @@ Public Class frmLeagueManager
         Dim g As New Collections.ArrayList
         Dim sr As New System.IO.StreamReader(gAppSettings.DataDirPath & "RECORDS.txt")
         Dim s As String = sr.ReadToEnd
+        sr.Close()
         ' Each record entry starts with the marker, so swapping it for the caret and splitting
         ' gives one piece per entry. The name is the text before the first "&". Every piece,
         ' including any text before the first marker, must contain an "&", or Substring throws.
@@ -896,12 +897,14 @@ Public Class frmLeagueManager
         Select Case Value
             Case 0
                 lvMain.Columns(0).Text = ""
+                lvMain.Columns(2).Text = "Record"
             Case 1
                 lvMain.Columns(0).Text = "Rank"
                 lvMain.Columns(2).Text = "Record"
         End Select
-        ' Always restores the Results/Record column width, undoing the zero width an unviewed
-        ' event may have set.
+        ' Always restores the Fighter header and the Results/Record column width, undoing what an
+        ' event's matchups may have set.
+        lvMain.Columns(1).Text = "Fighter"
         lvMain.Columns(2).Width = 200
     End Sub
 

@@ -233,6 +233,7 @@ Public Class frmViewer
         Try
             Dim frmOpt As New frmOptions
             frmOpt.ShowDialog(Me)
+            frmOpt.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
