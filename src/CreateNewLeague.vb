@@ -91,7 +91,7 @@ Class CreateNewLeague
 ' When the class file holds fewer fighters than the quota, the outer loop walks it again and
 ' reuses the same fighters as templates until the quota is reached. When it holds none, the
 ' class is written empty.
-newfighter:         Do
+                    Do
                         For Each strNewFighterInfo As String In alCurrentWtClass
                             nfd = PopulateNewFighterFromExisting(strNewFighterInfo)
                             ifd = New IntegratedFighterData
@@ -282,7 +282,7 @@ newfighter:         Do
 
 		Dim arrFighters As ArrayList = ParseClassFileForFighterData(strWtClassPath)
 		Dim intCounter, intLB, intUB As Integer
-		intCounter = CType(GetRandomNumber(arrFighters.Count - 1, 0), Integer)
+		intCounter = GetRandomNumber(arrFighters.Count - 1, 0)
 		Dim intfdNewFighter As New IntegratedFighterData
 		Dim nfdNewFighter As NewFighterData = PopulateNewFighterFromExisting(Convert.ToString(arrFighters(intCounter)))
 		Dim lifCurrent As LeagueInfo = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
@@ -512,25 +512,24 @@ newfighter:         Do
 			' Halves are exact in Double, so this equality test can be met exactly; the step
 			' direction is fixed once before the loop.
 			While .StatTotal <> dcTargetStatTotal
-				Dim ndwCurrent As NewFighterData = NFD
 				' Indexes 6 and 15 have no case, so Heart and Toughness are never stepped; case 16
 				' sets the index so the walk restarts at 0.
 				Select Case intIndex
-					Case 0 : ndwCurrent.Aggressiveness += dcInflator
-					Case 1 : ndwCurrent.Clinching += dcInflator
-					Case 2 : ndwCurrent.Conditioning += dcInflator
-					Case 3 : ndwCurrent.Efficiency += dcInflator
-					Case 4 : ndwCurrent.GroundPos += dcInflator
-					Case 5 : ndwCurrent.GroundStrike += dcInflator
-					Case 7 : ndwCurrent.Intelligence += dcInflator
-					Case 8 : ndwCurrent.Kicking += dcInflator
-					Case 9 : ndwCurrent.KillerInstinct += dcInflator
-					Case 10 : ndwCurrent.Punching += dcInflator
-					Case 11 : ndwCurrent.Speed += dcInflator
-					Case 12 : ndwCurrent.Strength += dcInflator
-					Case 13 : ndwCurrent.Submissions += dcInflator
-					Case 14 : ndwCurrent.TakeDowns += dcInflator
-					Case 16 : ndwCurrent.Sprawl += dcInflator : intIndex = -1
+					Case 0 : .Aggressiveness += dcInflator
+					Case 1 : .Clinching += dcInflator
+					Case 2 : .Conditioning += dcInflator
+					Case 3 : .Efficiency += dcInflator
+					Case 4 : .GroundPos += dcInflator
+					Case 5 : .GroundStrike += dcInflator
+					Case 7 : .Intelligence += dcInflator
+					Case 8 : .Kicking += dcInflator
+					Case 9 : .KillerInstinct += dcInflator
+					Case 10 : .Punching += dcInflator
+					Case 11 : .Speed += dcInflator
+					Case 12 : .Strength += dcInflator
+					Case 13 : .Submissions += dcInflator
+					Case 14 : .TakeDowns += dcInflator
+					Case 16 : .Sprawl += dcInflator : intIndex = -1
 				End Select
 				intIndex += 1
 			End While

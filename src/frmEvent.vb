@@ -470,11 +470,10 @@ Public Class frmEvent
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim alFC1, alFC2 As New ArrayList
-            Dim bDummy As Boolean = True
             If (cboTier.Text.Length > 0) AndAlso (cboWtClass1.Text.Length > 0) AndAlso (cboWtClass2.Text.Length > 0) Then
                 ' Select Case True runs the first Case whose expression is True, which is the one
                 ' naming the combo that raised the event. A tier change reloads both lists.
-                Select Case bDummy
+                Select Case True
                     Case (sender Is cboTier)
                         alFC1 = PopulateAvailableFightersArrayList(GetWtClassInitialsFromName(cboWtClass1.Text))
                         alFC2 = PopulateAvailableFightersArrayList(GetWtClassInitialsFromName(cboWtClass2.Text))
@@ -859,7 +858,7 @@ Public Class frmEvent
                     alNewStrat(0) = CInt(85 * (Fighter.Kicking / dTotal)).ToString
 
                     'Standup Power (Punching Power)
-                    alNewStrat(1) = CInt(85 - Convert.ToInt32(alNewStrat(0))).ToString
+                    alNewStrat(1) = (85 - Convert.ToInt32(alNewStrat(0))).ToString
 
                     'Standup Combo use
                     alNewStrat(2) = "10"
@@ -904,7 +903,7 @@ Public Class frmEvent
                     alNewStrat(0) = CInt(85 * (Fighter.Kicking / dTotal)).ToString
 
                     'Standup Power (Punching Power)
-                    alNewStrat(1) = CInt(85 - Convert.ToInt32(alNewStrat(0))).ToString
+                    alNewStrat(1) = (85 - Convert.ToInt32(alNewStrat(0))).ToString
 
                     'Standup Combo use
                     alNewStrat(2) = "10"
@@ -949,7 +948,7 @@ Public Class frmEvent
                     alNewStrat(0) = CInt(5 * (Fighter.Kicking / dTotal)).ToString
 
                     'Standup Power (Punching Power)
-                    alNewStrat(1) = CInt(5 - Convert.ToInt32(alNewStrat(0))).ToString
+                    alNewStrat(1) = (5 - Convert.ToInt32(alNewStrat(0))).ToString
 
                     'Standup Combo use
                     alNewStrat(2) = "85"
@@ -963,11 +962,9 @@ Public Class frmEvent
                     'Ground game depends on the clinch matchup
                     Dim ClinchPrim As AbilityRanking = CType(htFighter.Item("Clinch"), AbilityRanking)
                     Dim ClinchOpp As AbilityRanking = CType(htOpponent.Item("Clinch"), AbilityRanking)
-                    Dim bag As Boolean
-                    bag = True
                     ' Exactly one of the three comparisons is True, so every path sets slots 5 to
                     ' 11.
-                    Select Case bag
+                    Select Case True
                         Case ClinchPrim.LetterRank < ClinchOpp.LetterRank
                             'Clinch advantage - Do Damage on ground
                             'Ground and Pound Aggr
@@ -1054,7 +1051,7 @@ Public Class frmEvent
                     alNewStrat(0) = CInt(5 * (Fighter.Kicking / dTotal)).ToString
 
                     'Standup Power (Punching Power)
-                    alNewStrat(1) = CInt(5 - Convert.ToInt32(alNewStrat(0))).ToString
+                    alNewStrat(1) = (5 - Convert.ToInt32(alNewStrat(0))).ToString
 
                     'Standup Combo use
                     alNewStrat(2) = "85"
@@ -1068,9 +1065,7 @@ Public Class frmEvent
                     'Ground game depends on the clinch matchup
                     Dim ClinchPrim As AbilityRanking = CType(htFighter.Item("Clinch"), AbilityRanking)
                     Dim ClinchOpp As AbilityRanking = CType(htOpponent.Item("Clinch"), AbilityRanking)
-                    Dim bag As Boolean
-                    bag = True
-                    Select Case bag
+                    Select Case True
                         Case ClinchPrim.LetterRank < ClinchOpp.LetterRank
                             'Clinch advantage - Do Damage on ground
                             'Ground and Pound Aggr
@@ -2170,14 +2165,14 @@ Public Class frmEvent
                     Dim ichar As Integer
                     sbTemp.Append(gAppSettings.LastCardOPPath)
                     ichar = er.Fighter1.Name.LastIndexOf(Convert.ToChar(" "))
-                    sbTemp.Append(er.Fighter1.Name.Substring(ichar + 1).Replace(CStr(Convert.ToChar(34)), ""))
+                    sbTemp.Append(er.Fighter1.Name.Substring(ichar + 1).Replace(ControlChars.Quote, ""))
                     sbTemp.Append("_")
                     ichar = er.Fighter2.Name.LastIndexOf(Convert.ToChar(" "))
-                    sbTemp.Append(er.Fighter2.Name.Substring(ichar + 1).Replace(CStr(Convert.ToChar(34)), ""))
+                    sbTemp.Append(er.Fighter2.Name.Substring(ichar + 1).Replace(ControlChars.Quote, ""))
                     ' The report file name is the last word of each fighter's name with double
                     ' quotes removed, joined by "_", with the ".frf" extension, inside the event
                     ' folder.
-                    sbTemp.Append(System.IO.Path.GetExtension(".frf"))
+                    sbTemp.Append(".frf")
                     ' The matchup is found by the winner's name and the first match is used. In a
                     ' draw the winner is fighter one as GetVictoryResults reports it.
                     For Each muTemp In malCard

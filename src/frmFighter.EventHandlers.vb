@@ -507,7 +507,7 @@ Partial Public Class frmFighter
 				End If
 			End With
 
-			strNew = CStr(Westwind.Windows.Dialogs.InputForm.InputBox("Enter note text:", "Add Note Entry", strDate))
+			strNew = Westwind.Windows.Dialogs.InputForm.InputBox("Enter note text:", "Add Note Entry", strDate)
 
 			' A cancelled or empty entry leaves both files untouched.
 			If Not strNew Is Nothing Then

@@ -60,7 +60,6 @@ Partial Public Class frmFighter
         Dim RawFighterData() As String = LoadRawFighterDataFromSimFile(mifdLoad.FighterDataFile)
         Dim FighterDataFileText As String
         Dim sw As StreamWriter
-        Dim c As Integer
 
         ' A slot still showing "0" was never filled by its cost handler. Copying the current value
         ' keeps the writes below from storing zero for an untrained stat.
@@ -184,8 +183,7 @@ Partial Public Class frmFighter
         ' opening of the form.
         cmdSave.Enabled = False
         cmdCancel.Text = "Close"
-        c = mifdLoad.CurrentCash
-        txtCash.Text = c.ToString
+        txtCash.Text = mifdLoad.CurrentCash.ToString
     End Sub
     Private Sub CalculatePointsLeft()
         Dim Pts As Double, TotalPts As Double, HtPts As Double

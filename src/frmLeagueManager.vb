@@ -144,7 +144,7 @@ Public Class frmLeagueManager
                 Cost = CostToTrain(Total, iTrain)
                 If Cost <= IFD.CurrentCash Then
                     ' The / operator divides as Double, so 7 / 10 gives 0.7, not 0.
-                    ToTrain = CDbl(iTrain / 10)
+                    ToTrain = iTrain / 10
                     Exit For
                 End If
             Next
@@ -175,7 +175,7 @@ Public Class frmLeagueManager
                 End Select
                 ' Stats are trained round-robin, one per call, in the same 0 to 16 order as both
                 ' Select blocks; keep all three lists in step.
-                IFD.LastTrained += CByte(1)
+                IFD.LastTrained += 1
                 If IFD.LastTrained > 16 Then IFD.LastTrained = 0
             End If
 
@@ -859,14 +859,12 @@ Public Class frmLeagueManager
         Dim lim As Integer = leaders.Count - 1
         Dim IFD As IntegratedFighterData
         Dim lvi As ListViewItem
-        Dim Temp As Integer
         Dim li As LeagueInfo = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
 
         For i = 0 To lim
             IFD = CType(leaders(i), IntegratedFighterData)
-            Temp = i + 1
             ' Rank is shown with three digits; 7 becomes "007".
-            lvi = New ListViewItem(Temp.ToString("000"))
+            lvi = New ListViewItem((i + 1).ToString("000"))
             lvi.SubItems.Add(IFD.Name)
             lvi.SubItems.Add(IFD.Record)
             ' The Tag holds the fighter data file name, which view and train use to load the .ifd.

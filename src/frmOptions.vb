@@ -481,7 +481,6 @@ Public Class frmOptions
     End Sub
 
     Private Sub me_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles chkTimeGuesstimation.HelpRequested
-        Dim ctl As Control = DirectCast(sender, Control)
         ' Marking the event handled keeps the help request from passing on to the parent controls.
         hlpevent.Handled = True
     End Sub
