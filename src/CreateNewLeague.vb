@@ -112,17 +112,17 @@ Class CreateNewLeague
                                 Case 0
                                     intTierLB = mlsNew.StatFloor
                                     intTierUB = mlsNew.Tier1Cieling
-                                    nfd.RawData(67) = (GetRandomNumber(9, 0) + 21).ToString
+                                    nfd.RawData(RawData.Age) = (GetRandomNumber(9, 0) + 21).ToString
                                     ifd.CurrentCash = 0
                                 Case 1
                                     intTierLB = mlsNew.Tier1Cieling + 1
                                     intTierUB = mlsNew.Tier2Cieling
-                                    nfd.RawData(67) = (GetRandomNumber(9, 0) + 22).ToString
+                                    nfd.RawData(RawData.Age) = (GetRandomNumber(9, 0) + 22).ToString
                                     ifd.CurrentCash = 2500
                                 Case 2
                                     intTierLB = mlsNew.Tier2Cieling + 1
                                     intTierUB = mlsNew.Tier3Cieling
-                                    nfd.RawData(67) = (GetRandomNumber(9, 1) + 23).ToString
+                                    nfd.RawData(RawData.Age) = (GetRandomNumber(9, 1) + 23).ToString
                                     ifd.CurrentCash = 8000
                             End Select
 
@@ -290,17 +290,17 @@ Class CreateNewLeague
 			Case TierLevel.Newcomer
 				intLB = lifCurrent.StatFloor
 				intUB = lifCurrent.Tier1Cieling
-				nfdNewFighter.RawData(67) = (GetRandomNumber(9, 0) + 21).ToString
+				nfdNewFighter.RawData(RawData.Age) = (GetRandomNumber(9, 0) + 21).ToString
 				intfdNewFighter.CurrentCash = 0
 			Case TierLevel.Veteran
 				intLB = lifCurrent.Tier1Cieling + 1
 				intUB = lifCurrent.Tier2Cieling
-				nfdNewFighter.RawData(67) = (GetRandomNumber(9, 0) + 22).ToString
+				nfdNewFighter.RawData(RawData.Age) = (GetRandomNumber(9, 0) + 22).ToString
 				intfdNewFighter.CurrentCash = 2500
 			Case TierLevel.Elite
 				intLB = lifCurrent.Tier2Cieling + 1
 				intUB = lifCurrent.Tier3Cieling
-				nfdNewFighter.RawData(67) = (GetRandomNumber(9, 1) + 23).ToString
+				nfdNewFighter.RawData(RawData.Age) = (GetRandomNumber(9, 1) + 23).ToString
 				intfdNewFighter.CurrentCash = 8000
 		End Select
 		nfdNewFighter = RandomizeFighterStats(intLB, intUB, nfdNewFighter)
@@ -431,39 +431,39 @@ Class CreateNewLeague
 		Dim nfd As New NewFighterData()
 		nfd.RawData = LoadRawFighterDataFromSimFile(FighterDataFileName)
 		With nfd
-			.Name = .RawData(0).Replace("fighter=", "")
+			.Name = .RawData(RawData.Name).Replace("fighter=", "")
 
-			.Conditioning = Convert.ToDouble(.RawData(5))
-			.Efficiency = Convert.ToDouble(.RawData(6))
-			.Strength = Convert.ToDouble(.RawData(7))
-			.Speed = Convert.ToDouble(.RawData(8))
-			.Aggressiveness = Convert.ToDouble(.RawData(9))
-			.Punching = Convert.ToDouble(.RawData(10))
-			.Kicking = Convert.ToDouble(.RawData(11))
-			.Clinching = Convert.ToDouble(.RawData(12))
-			.TakeDowns = Convert.ToDouble(.RawData(13))
-			.GroundPos = Convert.ToDouble(.RawData(14))
-			.GroundStrike = Convert.ToDouble(.RawData(15))
-			.Submissions = Convert.ToDouble(.RawData(16))
-			.KillerInstinct = Convert.ToDouble(.RawData(17))
-			.Intelligence = Convert.ToDouble(.RawData(18))
-			.Toughness = Convert.ToDouble(.RawData(19))
-			.Heart = Convert.ToDouble(.RawData(20))
-			.Sprawl = Convert.ToDouble(.RawData(43))
+			.Conditioning = Convert.ToDouble(.RawData(RawData.Conditioning))
+			.Efficiency = Convert.ToDouble(.RawData(RawData.Efficiency))
+			.Strength = Convert.ToDouble(.RawData(RawData.Strength))
+			.Speed = Convert.ToDouble(.RawData(RawData.Speed))
+			.Aggressiveness = Convert.ToDouble(.RawData(RawData.Aggressiveness))
+			.Punching = Convert.ToDouble(.RawData(RawData.Punching))
+			.Kicking = Convert.ToDouble(.RawData(RawData.Kicking))
+			.Clinching = Convert.ToDouble(.RawData(RawData.Clinching))
+			.TakeDowns = Convert.ToDouble(.RawData(RawData.TakeDowns))
+			.GroundPos = Convert.ToDouble(.RawData(RawData.GroundPos))
+			.GroundStrike = Convert.ToDouble(.RawData(RawData.GroundStrike))
+			.Submissions = Convert.ToDouble(.RawData(RawData.Submissions))
+			.KillerInstinct = Convert.ToDouble(.RawData(RawData.KillerInstinct))
+			.Intelligence = Convert.ToDouble(.RawData(RawData.Intelligence))
+			.Toughness = Convert.ToDouble(.RawData(RawData.Toughness))
+			.Heart = Convert.ToDouble(.RawData(RawData.Heart))
+			.Sprawl = Convert.ToDouble(.RawData(RawData.Sprawl))
 
 			' These raw fields are reset so the generated fighter does not inherit the template's
 			' values for them.
-			.RawData(36) = "0"
-			.RawData(37) = "0"
-			.RawData(38) = "0"
+			.RawData(RawData.Wins) = "0"
+			.RawData(RawData.Losses) = "0"
+			.RawData(RawData.Draws) = "0"
 			.RawData(41) = "true"
-			.RawData(42) = "1000"
-			.RawData(4) = "none"
-			.RawData(69) = ""
+			.RawData(RawData.Ranking) = "1000"
+			.RawData(RawData.Team) = "none"
+			.RawData(RawData.FightHistory) = ""
 
-			If Convert.ToInt32(.RawData(3)) > 265 Then .RawData(3) = "265"
-			If Convert.ToInt32(.RawData(1)) > 6 Then .RawData(1) = "6"
-			If Convert.ToInt32(.RawData(1)) < 5 Then .RawData(1) = "5"
+			If Convert.ToInt32(.RawData(RawData.Weight)) > 265 Then .RawData(RawData.Weight) = "265"
+			If Convert.ToInt32(.RawData(RawData.HeightFeet)) > 6 Then .RawData(RawData.HeightFeet) = "6"
+			If Convert.ToInt32(.RawData(RawData.HeightFeet)) < 5 Then .RawData(RawData.HeightFeet) = "5"
 		End With
 
 		Return nfd
@@ -557,24 +557,24 @@ Class CreateNewLeague
 	Private Sub SaveNewFigherToLeagueFolder(ByVal SavePath As String, ByVal NFD As NewFighterData)
 		Dim strData As String
 		With NFD
-			.RawData(0) = .Name
-			.RawData(5) = .Conditioning.ToString
-			.RawData(6) = .Efficiency.ToString
-			.RawData(7) = .Strength.ToString
-			.RawData(8) = .Speed.ToString
-			.RawData(9) = .Aggressiveness.ToString
-			.RawData(10) = .Punching.ToString
-			.RawData(11) = .Kicking.ToString
-			.RawData(12) = .Clinching.ToString
-			.RawData(13) = .TakeDowns.ToString
-			.RawData(14) = .GroundPos.ToString
-			.RawData(15) = .GroundStrike.ToString
-			.RawData(16) = .Submissions.ToString
-			.RawData(17) = .KillerInstinct.ToString
-			.RawData(18) = .Intelligence.ToString
-			.RawData(19) = .Toughness.ToString
-			.RawData(20) = .Heart.ToString
-			.RawData(43) = .Sprawl.ToString
+			.RawData(RawData.Name) = .Name
+			.RawData(RawData.Conditioning) = .Conditioning.ToString
+			.RawData(RawData.Efficiency) = .Efficiency.ToString
+			.RawData(RawData.Strength) = .Strength.ToString
+			.RawData(RawData.Speed) = .Speed.ToString
+			.RawData(RawData.Aggressiveness) = .Aggressiveness.ToString
+			.RawData(RawData.Punching) = .Punching.ToString
+			.RawData(RawData.Kicking) = .Kicking.ToString
+			.RawData(RawData.Clinching) = .Clinching.ToString
+			.RawData(RawData.TakeDowns) = .TakeDowns.ToString
+			.RawData(RawData.GroundPos) = .GroundPos.ToString
+			.RawData(RawData.GroundStrike) = .GroundStrike.ToString
+			.RawData(RawData.Submissions) = .Submissions.ToString
+			.RawData(RawData.KillerInstinct) = .KillerInstinct.ToString
+			.RawData(RawData.Intelligence) = .Intelligence.ToString
+			.RawData(RawData.Toughness) = .Toughness.ToString
+			.RawData(RawData.Heart) = .Heart.ToString
+			.RawData(RawData.Sprawl) = .Sprawl.ToString
 
 			strData = "fighter="
 			strData &= String.Join("........", .RawData)

@@ -1763,10 +1763,10 @@ Public Class frmEvent
             With ftotRetVal
                 ' Raw field positions: 0 is "fighter=" plus the name, 1 and 2 are feet and inches
                 ' (6 and 2 give 6'2''), 3 is weight, and 36 to 38 are wins, losses and draws.
-                .Name = astrRawFighterData(0).Replace("fighter=", "")
-                .Height = astrRawFighterData(1) & "'" & astrRawFighterData(2) & "''"
-                .Weight = astrRawFighterData(3)
-                .Record = astrRawFighterData(36) & "-" & astrRawFighterData(37) & "-" & astrRawFighterData(38)
+                .Name = astrRawFighterData(RawData.Name).Replace("fighter=", "")
+                .Height = astrRawFighterData(RawData.HeightFeet) & "'" & astrRawFighterData(RawData.HeightInches) & "''"
+                .Weight = astrRawFighterData(RawData.Weight)
+                .Record = astrRawFighterData(RawData.Wins) & "-" & astrRawFighterData(RawData.Losses) & "-" & astrRawFighterData(RawData.Draws)
             End With
             Return ftotRetVal
         End Function
@@ -2536,8 +2536,8 @@ Public Class frmEvent
 
                 ' Raw field 69 is the fight history. It is written back to the sim file before the
                 ' .ifd is saved.
-                alRaw(69) = UpdateAndFormatFightHistory(FightResult, ifdUpdate.Name, alRaw(69), EventID, ep.ToString, strNotes)
-                .FightHistory = alRaw(69)
+                alRaw(RawData.FightHistory) = UpdateAndFormatFightHistory(FightResult, ifdUpdate.Name, alRaw(RawData.FightHistory), EventID, ep.ToString, strNotes)
+                .FightHistory = alRaw(RawData.FightHistory)
 
                 'write new alRaw to the IFD data...
                 strNotes = String.Join("........", alRaw)

@@ -517,7 +517,7 @@ Partial Public Class frmFighter
 					' History is field 69 of the raw data, with entries separated by "___". Split
 					' here takes only a single character, so "___" is first swapped for gcCaret. A
 					' note that contains gcCaret would therefore split into an extra entry.
-					strFightHistory = strData(69).Replace("___", gcCaret).Split(gcCaret)
+					strFightHistory = strData(RawData.FightHistory).Replace("___", gcCaret).Split(gcCaret)
 
 					'	2)	modify/split line that was selected into string array
 					strFields = strFightHistory(lvFightHistory.SelectedIndices(0)).Split(CChar("|"))
@@ -530,7 +530,7 @@ Partial Public Class frmFighter
 					strFightHistory(lvFightHistory.SelectedIndices(0)) = String.Join("|", strFields)
 
 					'	4)	rebuild single string from history array & write files
-					strData(69) = String.Join("___", strFightHistory)
+					strData(RawData.FightHistory) = String.Join("___", strFightHistory)
 
 					' raw
 					sw = New StreamWriter(gAppSettings.FighterDirPath & mifdLoad.FighterDataFile & ".txt", False)
@@ -540,13 +540,13 @@ Partial Public Class frmFighter
 					sw.Close()
 
 					' and IFD
-					mifdLoad.FightHistory = strData(69)
+					mifdLoad.FightHistory = strData(RawData.FightHistory)
 					' The .ifd copy gets the same history string, so the raw and .ifd files match
 					' after the note.
 					SaveIntegratedFighterData(mifdLoad, gAppSettings.FighterDirPath & mifdLoad.FighterDataFile & ".ifd")
 
 					' 5) repopulate fight history listviews
-					PopulateFightHistory(strData(69))
+					PopulateFightHistory(strData(RawData.FightHistory))
 				End If
 			End If
 

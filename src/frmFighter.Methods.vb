@@ -73,95 +73,95 @@ Partial Public Class frmFighter
         ' matches case-insensitive.
         Select Case cboTrain.Text
             Case "Aggressiveness"
-                RawFighterData(9) = lblNewVal1.Text
+                RawFighterData(RawData.Aggressiveness) = lblNewVal1.Text
                 mifdLoad.Aggressiveness = Convert.ToDouble(lblNewVal1.Text)
             Case "Clinching"
-                RawFighterData(12) = lblNewVal1.Text
+                RawFighterData(RawData.Clinching) = lblNewVal1.Text
                 mifdLoad.Clinching = Convert.ToDouble(lblNewVal1.Text)
             Case "Conditioning"
-                RawFighterData(5) = lblNewVal1.Text
+                RawFighterData(RawData.Conditioning) = lblNewVal1.Text
                 mifdLoad.Conditioning = Convert.ToDouble(lblNewVal1.Text)
             Case "Efficiency"
-                RawFighterData(6) = lblNewVal1.Text
+                RawFighterData(RawData.Efficiency) = lblNewVal1.Text
                 mifdLoad.Efficiency = Convert.ToDouble(lblNewVal1.Text)
             Case "GroundPos"
-                RawFighterData(14) = lblNewVal1.Text
+                RawFighterData(RawData.GroundPos) = lblNewVal1.Text
                 mifdLoad.GroundPos = Convert.ToDouble(lblNewVal1.Text)
             Case "GroundStrike"
-                RawFighterData(15) = lblNewVal1.Text
+                RawFighterData(RawData.GroundStrike) = lblNewVal1.Text
                 mifdLoad.GroundStrike = Convert.ToDouble(lblNewVal1.Text)
             Case "Heart"
-                RawFighterData(20) = lblNewVal1.Text
+                RawFighterData(RawData.Heart) = lblNewVal1.Text
                 mifdLoad.Heart = Convert.ToDouble(lblNewVal1.Text)
             Case "Intelligence"
-                RawFighterData(18) = lblNewVal1.Text
+                RawFighterData(RawData.Intelligence) = lblNewVal1.Text
                 mifdLoad.Intelligence = Convert.ToDouble(lblNewVal1.Text)
             Case "Kicking"
-                RawFighterData(11) = lblNewVal1.Text
+                RawFighterData(RawData.Kicking) = lblNewVal1.Text
                 mifdLoad.Kicking = Convert.ToDouble(lblNewVal1.Text)
             Case "Killer Instinct"
-                RawFighterData(17) = lblNewVal1.Text
+                RawFighterData(RawData.KillerInstinct) = lblNewVal1.Text
                 mifdLoad.KillerInstinct = Convert.ToDouble(lblNewVal1.Text)
             Case "Punching"
-                RawFighterData(10) = lblNewVal1.Text
+                RawFighterData(RawData.Punching) = lblNewVal1.Text
                 mifdLoad.Punching = Convert.ToDouble(lblNewVal1.Text)
             Case "Submissions"
-                RawFighterData(16) = lblNewVal1.Text
+                RawFighterData(RawData.Submissions) = lblNewVal1.Text
                 mifdLoad.Submissions = Convert.ToDouble(lblNewVal1.Text)
             Case "TakeDowns"
-                RawFighterData(13) = lblNewVal1.Text
+                RawFighterData(RawData.TakeDowns) = lblNewVal1.Text
                 mifdLoad.TakeDowns = Convert.ToDouble(lblNewVal1.Text)
             Case "Toughness"
-                RawFighterData(19) = lblNewVal1.Text
+                RawFighterData(RawData.Toughness) = lblNewVal1.Text
                 mifdLoad.Toughness = Convert.ToDouble(lblNewVal1.Text)
             Case "Speed"
-                RawFighterData(8) = lblNewVal1.Text
+                RawFighterData(RawData.Speed) = lblNewVal1.Text
                 mifdLoad.Speed = Convert.ToDouble(lblNewVal1.Text)
             Case "Strength"
-                RawFighterData(7) = lblNewVal1.Text
+                RawFighterData(RawData.Strength) = lblNewVal1.Text
                 mifdLoad.Strength = Convert.ToDouble(lblNewVal1.Text)
             Case "Sprawl"
-                RawFighterData(43) = lblNewVal1.Text
+                RawFighterData(RawData.Sprawl) = lblNewVal1.Text
                 mifdLoad.Sprawl = Convert.ToDouble(lblNewVal1.Text)
             Case "Muay Thai"
-                RawFighterData(12) = lblNewVal1.Text
+                RawFighterData(RawData.Clinching) = lblNewVal1.Text
                 mifdLoad.Clinching = Convert.ToDouble(lblNewVal1.Text)
-                RawFighterData(11) = lblNewVal2.Text
+                RawFighterData(RawData.Kicking) = lblNewVal2.Text
                 mifdLoad.Kicking = Convert.ToDouble(lblNewVal2.Text)
-                RawFighterData(17) = lblNewVal3.Text
+                RawFighterData(RawData.KillerInstinct) = lblNewVal3.Text
                 mifdLoad.KillerInstinct = Convert.ToDouble(lblNewVal3.Text)
             Case "Wrestling"
-                RawFighterData(13) = lblNewVal1.Text
+                RawFighterData(RawData.TakeDowns) = lblNewVal1.Text
                 mifdLoad.TakeDowns = Convert.ToDouble(lblNewVal1.Text)
-                RawFighterData(43) = lblNewVal2.Text
+                RawFighterData(RawData.Sprawl) = lblNewVal2.Text
                 mifdLoad.Sprawl = Convert.ToDouble(lblNewVal2.Text)
-                RawFighterData(15) = lblNewVal3.Text
+                RawFighterData(RawData.GroundStrike) = lblNewVal3.Text
                 mifdLoad.GroundStrike = Convert.ToDouble(lblNewVal3.Text)
             Case "BJJ"
-                RawFighterData(14) = lblNewVal1.Text
+                RawFighterData(RawData.GroundPos) = lblNewVal1.Text
                 mifdLoad.GroundPos = Convert.ToDouble(lblNewVal1.Text)
-                RawFighterData(16) = lblNewVal2.Text
+                RawFighterData(RawData.Submissions) = lblNewVal2.Text
                 mifdLoad.Submissions = Convert.ToDouble(lblNewVal2.Text)
-                RawFighterData(6) = lblNewVal3.Text
+                RawFighterData(RawData.Efficiency) = lblNewVal3.Text
                 mifdLoad.Efficiency = Convert.ToDouble(lblNewVal3.Text)
             Case "Boxing"
-                RawFighterData(10) = lblNewVal1.Text
+                RawFighterData(RawData.Punching) = lblNewVal1.Text
                 mifdLoad.Punching = Convert.ToDouble(lblNewVal1.Text)
-                RawFighterData(19) = lblNewVal2.Text
+                RawFighterData(RawData.Toughness) = lblNewVal2.Text
                 mifdLoad.Toughness = Convert.ToDouble(lblNewVal2.Text)
-                RawFighterData(9) = lblNewVal3.Text
+                RawFighterData(RawData.Aggressiveness) = lblNewVal3.Text
                 mifdLoad.Aggressiveness = Convert.ToDouble(lblNewVal3.Text)
             Case "Personal Training"
-                RawFighterData(5) = lblNewVal1.Text
+                RawFighterData(RawData.Conditioning) = lblNewVal1.Text
                 mifdLoad.Conditioning = Convert.ToDouble(lblNewVal1.Text)
-                RawFighterData(7) = lblNewVal2.Text
+                RawFighterData(RawData.Strength) = lblNewVal2.Text
                 mifdLoad.Strength = Convert.ToDouble(lblNewVal2.Text)
-                RawFighterData(8) = lblNewVal3.Text
+                RawFighterData(RawData.Speed) = lblNewVal3.Text
                 mifdLoad.Speed = Convert.ToDouble(lblNewVal3.Text)
             Case "Mental Conditioning"
-                RawFighterData(18) = lblNewVal1.Text
+                RawFighterData(RawData.Intelligence) = lblNewVal1.Text
                 mifdLoad.Intelligence = Convert.ToDouble(lblNewVal1.Text)
-                RawFighterData(20) = lblNewVal2.Text
+                RawFighterData(RawData.Heart) = lblNewVal2.Text
                 mifdLoad.Heart = Convert.ToDouble(lblNewVal2.Text)
         End Select
 
@@ -414,7 +414,7 @@ Partial Public Class frmFighter
         Return Total.ToString("#0.0")
     End Function
     Private Sub LoadIFDToForm()
-        Dim RawData() As String = LoadRawFighterDataFromSimFile(mifdLoad.FighterDataFile)
+        Dim astrRawData() As String = LoadRawFighterDataFromSimFile(mifdLoad.FighterDataFile)
         Dim TotalInches As Decimal
         Dim sbTypeHistory As Text.StringBuilder
 
@@ -424,13 +424,13 @@ Partial Public Class frmFighter
             txtLName.Text = .LastName
             ' Height is rebuilt from feet in field 1 and inches in field 2. For example, 5 and 10
             ' give 70.
-            TotalInches = Convert.ToDecimal(RawData(1)) * 12
-            TotalInches = TotalInches + Convert.ToDecimal(RawData(2))
+            TotalInches = Convert.ToDecimal(astrRawData(RawData.HeightFeet)) * 12
+            TotalInches = TotalInches + Convert.ToDecimal(astrRawData(RawData.HeightInches))
             nudHt.Value = TotalInches
-            nudWt.Value = Convert.ToDecimal(RawData(3))
+            nudWt.Value = Convert.ToDecimal(astrRawData(RawData.Weight))
             ' Age is read from field 67, where CreateNewFighter stores it.
-            nudAge.Value = Convert.ToDecimal(RawData(67))
-            txtTeam.Text = RawData(4)
+            nudAge.Value = Convert.ToDecimal(astrRawData(RawData.Age))
+            txtTeam.Text = astrRawData(RawData.Team)
             nudConditioning.Value = Convert.ToDecimal(.Conditioning)
             nudEfficiency.Value = Convert.ToDecimal(.Efficiency)
             nudStrength.Value = Convert.ToDecimal(.Strength)

@@ -27,27 +27,27 @@ Public Class frmLeagueManager
     ''' treated as holding the age at index 67 and stat values at the other indexes used below.
     ''' </summary>
     Private Sub AgeFighter(ByRef IFD As IntegratedFighterData, ByRef SimData() As String)
-        Dim NewAge As Integer = CInt(SimData(67)) + 1
+        Dim NewAge As Integer = CInt(SimData(RawData.Age)) + 1
         Dim NewValue As Double
         ' Past 30, every listed stat drops by 0.1 in both copies each time this runs.
         If NewAge > 30 Then
-            SimData(9) = (CDbl(SimData(9)) - 0.1).ToString
-            SimData(12) = (CDbl(SimData(12)) - 0.1).ToString
-            SimData(5) = (CDbl(SimData(5)) - 0.1).ToString
-            SimData(6) = (CDbl(SimData(6)) - 0.1).ToString
-            SimData(14) = (CDbl(SimData(14)) - 0.1).ToString
-            SimData(15) = (CDbl(SimData(15)) - 0.1).ToString
-            SimData(20) = (CDbl(SimData(20)) - 0.1).ToString
-            SimData(18) = (CDbl(SimData(18)) - 0.1).ToString
-            SimData(11) = (CDbl(SimData(11)) - 0.1).ToString
-            SimData(17) = (CDbl(SimData(17)) - 0.1).ToString
-            SimData(10) = (CDbl(SimData(10)) - 0.1).ToString
-            SimData(8) = (CDbl(SimData(8)) - 0.1).ToString
-            SimData(43) = (CDbl(SimData(43)) - 0.1).ToString
-            SimData(7) = (CDbl(SimData(7)) - 0.1).ToString
-            SimData(16) = (CDbl(SimData(16)) - 0.1).ToString
-            SimData(13) = (CDbl(SimData(13)) - 0.1).ToString
-            SimData(19) = (CDbl(SimData(19)) - 0.1).ToString
+            SimData(RawData.Aggressiveness) = (CDbl(SimData(RawData.Aggressiveness)) - 0.1).ToString
+            SimData(RawData.Clinching) = (CDbl(SimData(RawData.Clinching)) - 0.1).ToString
+            SimData(RawData.Conditioning) = (CDbl(SimData(RawData.Conditioning)) - 0.1).ToString
+            SimData(RawData.Efficiency) = (CDbl(SimData(RawData.Efficiency)) - 0.1).ToString
+            SimData(RawData.GroundPos) = (CDbl(SimData(RawData.GroundPos)) - 0.1).ToString
+            SimData(RawData.GroundStrike) = (CDbl(SimData(RawData.GroundStrike)) - 0.1).ToString
+            SimData(RawData.Heart) = (CDbl(SimData(RawData.Heart)) - 0.1).ToString
+            SimData(RawData.Intelligence) = (CDbl(SimData(RawData.Intelligence)) - 0.1).ToString
+            SimData(RawData.Kicking) = (CDbl(SimData(RawData.Kicking)) - 0.1).ToString
+            SimData(RawData.KillerInstinct) = (CDbl(SimData(RawData.KillerInstinct)) - 0.1).ToString
+            SimData(RawData.Punching) = (CDbl(SimData(RawData.Punching)) - 0.1).ToString
+            SimData(RawData.Speed) = (CDbl(SimData(RawData.Speed)) - 0.1).ToString
+            SimData(RawData.Sprawl) = (CDbl(SimData(RawData.Sprawl)) - 0.1).ToString
+            SimData(RawData.Strength) = (CDbl(SimData(RawData.Strength)) - 0.1).ToString
+            SimData(RawData.Submissions) = (CDbl(SimData(RawData.Submissions)) - 0.1).ToString
+            SimData(RawData.TakeDowns) = (CDbl(SimData(RawData.TakeDowns)) - 0.1).ToString
+            SimData(RawData.Toughness) = (CDbl(SimData(RawData.Toughness)) - 0.1).ToString
 
             IFD.Aggressiveness -= 0.1
             IFD.Clinching -= 0.1
@@ -72,34 +72,34 @@ Public Class frmLeagueManager
         If NewAge > 35 Then
             Select Case GetRandomNumber(3, 0)
                 Case 0
-                    NewValue = CDbl(SimData(5))
+                    NewValue = CDbl(SimData(RawData.Conditioning))
                     NewValue -= 1
                     If NewValue < 2 Then NewValue = 2
-                    SimData(5) = NewValue.ToString
+                    SimData(RawData.Conditioning) = NewValue.ToString
                     IFD.Conditioning = NewValue
                 Case 1
-                    NewValue = CDbl(SimData(6))
+                    NewValue = CDbl(SimData(RawData.Efficiency))
                     NewValue -= 1
                     If NewValue < 2 Then NewValue = 2
-                    SimData(6) = NewValue.ToString
+                    SimData(RawData.Efficiency) = NewValue.ToString
                     IFD.Efficiency = NewValue
                 Case 2
-                    NewValue = CDbl(SimData(7))
+                    NewValue = CDbl(SimData(RawData.Strength))
                     NewValue -= 1
                     If NewValue < 2 Then NewValue = 2
-                    SimData(7) = NewValue.ToString
+                    SimData(RawData.Strength) = NewValue.ToString
                     IFD.Strength = NewValue
                 Case 3
-                    NewValue = CDbl(SimData(8))
+                    NewValue = CDbl(SimData(RawData.Speed))
                     NewValue -= 1
                     If NewValue < 2 Then NewValue = 2
-                    SimData(8) = NewValue.ToString
+                    SimData(RawData.Speed) = NewValue.ToString
                     IFD.Speed = NewValue
             End Select
         End If
         ' The new age is written back last, so both checks above use the age after this year's
         ' increment.
-        SimData(67) = NewAge.ToString
+        SimData(RawData.Age) = NewAge.ToString
     End Sub
 
     ''' <summary>
