@@ -1277,11 +1277,10 @@ Public Class frmEvent
                     Case Is <= Convert.ToInt32(dr.Item("SevMajor"))
                         sbTemp.Append("major ")
                 End Select
-                ' gcCaret and 0 tag the line with line-type code 0, like the tags FormatUFCResults
-                ' adds.
-                sbTemp.Append("injury." & gcCaret & 0 & gcLF)
+                ' The caret and the Standard code tag the line like the tags FormatUFCResults adds.
+                sbTemp.Append("injury." & gcCaret & CInt(FightFormatOptions.LineType.Standard) & gcLF)
             Else
-                sbTemp.Append(VR.Winner & " sustained no significant injuries." & gcCaret & 0 & gcLF)
+                sbTemp.Append(VR.Winner & " sustained no significant injuries." & gcCaret & CInt(FightFormatOptions.LineType.Standard) & gcLF)
             End If
 
             If VR.WasADraw Then
@@ -1314,9 +1313,9 @@ Public Class frmEvent
                     Case Is <= Convert.ToInt32(dr.Item("SevMajor"))
                         sbTemp.Append("major ")
                 End Select
-                sbTemp.Append("injury." & gcCaret & 0)
+                sbTemp.Append("injury." & gcCaret & CInt(FightFormatOptions.LineType.Standard))
             Else
-                sbTemp.Append(VR.Loser & " sustained no significant injuries." & gcCaret & 0)
+                sbTemp.Append(VR.Loser & " sustained no significant injuries." & gcCaret & CInt(FightFormatOptions.LineType.Standard))
             End If
 
             Return sbTemp.ToString
@@ -2209,14 +2208,14 @@ Public Class frmEvent
                         ' loser's title string moves across. A draw leaves the belt where it is.
                         If ifdWinner.Title.Length > 0 Then
                             'Champ defended the title...
-                            strEventInfo = gcLF & ifdWinner.Name & " defends the title!!!!" & gcCaret & 5
+                            strEventInfo = gcLF & ifdWinner.Name & " defends the title!!!!" & gcCaret & CInt(FightFormatOptions.LineType.Status)
                         ElseIf Not er.Summary.WasADraw Then
                             'Challenger won. . . 
                             ifdWinner.Title = ifdLoser.Title
                             ifdLoser.Title = ""
                             SaveIntegratedFighterData(ifdWinner, gAppSettings.FighterDirPath & ifdWinner.FighterDataFile & ".ifd")
                             SaveIntegratedFighterData(ifdLoser, gAppSettings.FighterDirPath & ifdLoser.FighterDataFile & ".ifd")
-                            strEventInfo = gcLF & ifdWinner.Name & " WINS THE TITLE!!!!!" & gcCaret & 5
+                            strEventInfo = gcLF & ifdWinner.Name & " WINS THE TITLE!!!!!" & gcCaret & CInt(FightFormatOptions.LineType.Status)
                         End If
                     End If
                     er.ResultsText &= strEventInfo

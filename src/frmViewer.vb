@@ -259,20 +259,21 @@ Public Class frmViewer
         '** Procedures: Private Function GetFontOptionFromCaret
         '** Description: Converts special codes in card file to RTF text.
         Select Case Convert.ToInt32(SourceLineType)
-            ' Codes 0, 4 and 8 all use the standard style. Unknown codes warn and fall back to it.
-            Case 0, 4, 8
+            ' Standard, Informational and Administrative lines share the standard style. Unknown codes
+            ' warn and fall back to it.
+            Case FightFormatOptions.LineType.Standard, FightFormatOptions.LineType.Informational, FightFormatOptions.LineType.Administrative
                 Return gUFCOptions.Standard
-            Case 7
+            Case FightFormatOptions.LineType.SectionHeader
                 Return gUFCOptions.SectionHeader
-            Case 5
+            Case FightFormatOptions.LineType.Status
                 Return gUFCOptions.Status
-            Case 6
+            Case FightFormatOptions.LineType.Stoppage
                 Return gUFCOptions.Stoppage
-            Case 1
+            Case FightFormatOptions.LineType.StrikeResult
                 Return gUFCOptions.StrikeResult
-            Case 2
+            Case FightFormatOptions.LineType.SubmissionResult
                 Return gUFCOptions.SubmissionResult
-            Case 3
+            Case FightFormatOptions.LineType.TakeDownResult
                 Return gUFCOptions.TakeDownResult
             Case Else
                 MessageBox.Show("Unknown line type")
