@@ -283,7 +283,7 @@ Class CreateNewLeague
 		Dim arrFighters As ArrayList = ParseClassFileForFighterData(strWtClassPath)
 		Dim intCounter, intLB, intUB As Integer
 		intCounter = GetRandomNumber(arrFighters.Count - 1, 0)
-		Dim intfdNewFighter As New IntegratedFighterData
+		Dim ifdNewFighter As New IntegratedFighterData
 		Dim nfdNewFighter As NewFighterData = PopulateNewFighterFromExisting(Convert.ToString(arrFighters(intCounter)))
 		Dim lifCurrent As LeagueInfo = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
 		Select Case Tier
@@ -291,17 +291,17 @@ Class CreateNewLeague
 				intLB = lifCurrent.StatFloor
 				intUB = lifCurrent.Tier1Cieling
 				nfdNewFighter.RawData(RawData.Age) = (GetRandomNumber(9, 0) + 21).ToString
-				intfdNewFighter.CurrentCash = 0
+				ifdNewFighter.CurrentCash = 0
 			Case TierLevel.Veteran
 				intLB = lifCurrent.Tier1Cieling + 1
 				intUB = lifCurrent.Tier2Cieling
 				nfdNewFighter.RawData(RawData.Age) = (GetRandomNumber(9, 0) + 22).ToString
-				intfdNewFighter.CurrentCash = 2500
+				ifdNewFighter.CurrentCash = 2500
 			Case TierLevel.Elite
 				intLB = lifCurrent.Tier2Cieling + 1
 				intUB = lifCurrent.Tier3Cieling
 				nfdNewFighter.RawData(RawData.Age) = (GetRandomNumber(9, 1) + 23).ToString
-				intfdNewFighter.CurrentCash = 8000
+				ifdNewFighter.CurrentCash = 8000
 		End Select
 		nfdNewFighter = RandomizeFighterStats(intLB, intUB, nfdNewFighter)
 		' Here the cap is always random, drawn between StatFloor and Tier3Cieling of the loaded
@@ -312,9 +312,9 @@ Class CreateNewLeague
 			Do Until intCounter + nfdNewFighter.StatTotal <= intUB
 				intCounter -= 1
 			Loop
-			intfdNewFighter.StatCap = Convert.ToInt32(nfdNewFighter.StatTotal + intCounter)
+			ifdNewFighter.StatCap = Convert.ToInt32(nfdNewFighter.StatTotal + intCounter)
 		Else
-			intfdNewFighter.StatCap = intCounter
+			ifdNewFighter.StatCap = intCounter
 		End If
 		Dim strName() As String = GetRandomName()
 		Dim strCurrentName As String = String.Join(" ", strName)
@@ -324,23 +324,23 @@ Class CreateNewLeague
 			strName = GetRandomName()
 			strCurrentName = String.Join(" ", strName)
 		End While
-		intfdNewFighter.FirstName = strName(0)
-		intfdNewFighter.LastName = strName(1)
-		nfdNewFighter.Name = intfdNewFighter.FirstName & " " & intfdNewFighter.LastName
+		ifdNewFighter.FirstName = strName(0)
+		ifdNewFighter.LastName = strName(1)
+		nfdNewFighter.Name = ifdNewFighter.FirstName & " " & ifdNewFighter.LastName
 		' Unlike CreateLeague, auto-train and the base purse of 500 are fixed here rather than
 		' taken from league settings.
-		intfdNewFighter.AutoTrain = True
+		ifdNewFighter.AutoTrain = True
 		intLB = 1
-		intfdNewFighter.FighterDataFile = intfdNewFighter.LastName
-		intfdNewFighter.StarPoints = 1.0
-		intfdNewFighter.BasePurse = 500
-		While IO.File.Exists(gAppSettings.FighterDirPath & intfdNewFighter.FighterDataFile & ".txt")
-			intfdNewFighter.FighterDataFile = intfdNewFighter.LastName & intLB.ToString
+		ifdNewFighter.FighterDataFile = ifdNewFighter.LastName
+		ifdNewFighter.StarPoints = 1.0
+		ifdNewFighter.BasePurse = 500
+		While IO.File.Exists(gAppSettings.FighterDirPath & ifdNewFighter.FighterDataFile & ".txt")
+			ifdNewFighter.FighterDataFile = ifdNewFighter.LastName & intLB.ToString
 			intLB += 1
 		End While
-		SaveNewFigherToLeagueFolder(gAppSettings.FighterDirPath & intfdNewFighter.FighterDataFile & ".txt", nfdNewFighter)
+		SaveNewFigherToLeagueFolder(gAppSettings.FighterDirPath & ifdNewFighter.FighterDataFile & ".txt", nfdNewFighter)
 
-		With intfdNewFighter
+		With ifdNewFighter
 			.Conditioning = nfdNewFighter.Conditioning
 			.Efficiency = nfdNewFighter.Efficiency
 			.Strength = nfdNewFighter.Strength
@@ -361,10 +361,10 @@ Class CreateNewLeague
 			.LossTypeHistory = GetBlankTypeHistory()
 			.WinTypeHistory = GetBlankTypeHistory()
 		End With
-		SaveIntegratedFighterData(intfdNewFighter, gAppSettings.FighterDirPath & intfdNewFighter.FighterDataFile & ".ifd")
+		SaveIntegratedFighterData(ifdNewFighter, gAppSettings.FighterDirPath & ifdNewFighter.FighterDataFile & ".ifd")
 		strFileText = RaiseClassFileCount(strFileText)
 		' The new entry goes at the end; the file is not re-sorted.
-		strFileText = strFileText & "........" & nfdNewFighter.Name & "___" & intfdNewFighter.FighterDataFile & ".txt"
+		strFileText = strFileText & "........" & nfdNewFighter.Name & "___" & ifdNewFighter.FighterDataFile & ".txt"
 		' False overwrites the file with the text read earlier plus the new entry.
 		Dim sw As New IO.StreamWriter(strWtClassPath, False)
 		sw.Write(strFileText)

@@ -331,13 +331,13 @@ Public Class Globals
     Dim objFighters As ArrayList = ParseClassFileForFighterData(Globals.gAppSettings.FighterDirPath & SourceFile)
     Dim List As New ArrayList
     Dim objFighter As IntegratedFighterData
-    Dim alT1List(2) As ArrayList
+    Dim alTierLists(2) As ArrayList
     Dim intX As Integer
     Dim f As String
     Dim ObjLeagueInfo As Globals.LeagueInfo
 
     For intX = 0 To 2
-      alT1List(intX) = New ArrayList()
+      alTierLists(intX) = New ArrayList()
     Next
 
     For Each f In objFighters
@@ -347,11 +347,11 @@ Public Class Globals
       ' that moment. Each fighter lands in exactly one sublist, and a tier with no fighters
       ' gives an empty sublist.
       ObjLeagueInfo = Globals.LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
-      alT1List(GetTierFromStatTotal(objFighter.StatTotal, ObjLeagueInfo)).Add(objFighter)
+      alTierLists(GetTierFromStatTotal(objFighter.StatTotal, ObjLeagueInfo)).Add(objFighter)
     Next
 
     For intX = 0 To 2
-      List.Add(alT1List(intX))
+      List.Add(alTierLists(intX))
     Next
 
     Return List
@@ -863,7 +863,7 @@ Public Class Globals
       End If
 
       Dim intResults As Integer
-      Dim x2TierRec As Globals.TierRecord, y2TierRec As Globals.TierRecord
+      Dim xTierRec As Globals.TierRecord, yTierRec As Globals.TierRecord
       Dim ObjLeagueInfo As Globals.LeagueInfo
 
       ' league.info is read from disk on every comparison, so a single sort reads it many times.
@@ -874,29 +874,29 @@ Public Class Globals
       ' there.
       Select Case Globals.GetTierFromStatTotal(ifdX.StatTotal, ObjLeagueInfo)
         Case Globals.TierLevel.Newcomer
-          x2TierRec = ifdX.T1Record
+          xTierRec = ifdX.T1Record
 
         Case Globals.TierLevel.Veteran
-          x2TierRec = ifdX.T2Record
+          xTierRec = ifdX.T2Record
 
         Case Globals.TierLevel.Elite
-          x2TierRec = ifdX.T3Record
+          xTierRec = ifdX.T3Record
 
       End Select
 
       Select Case Globals.GetTierFromStatTotal(ifdY.StatTotal, ObjLeagueInfo)
         Case Globals.TierLevel.Newcomer
-          y2TierRec = ifdY.T1Record
+          yTierRec = ifdY.T1Record
 
         Case Globals.TierLevel.Veteran
-          y2TierRec = ifdY.T2Record
+          yTierRec = ifdY.T2Record
 
         Case Globals.TierLevel.Elite
-          y2TierRec = ifdY.T3Record
+          yTierRec = ifdY.T3Record
 
       End Select
 
-      intResults = DoComparison(x2TierRec, y2TierRec)
+      intResults = DoComparison(xTierRec, yTierRec)
 
       If intResults = 0 Then
         ' Equal records rank the higher StatTotal first. Equal totals compare as 0.

@@ -105,8 +105,8 @@ Public Class frmEvent
     Private Sub cmdAddFight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddFight.Click
         Try
             Me.Cursor = Cursors.WaitCursor
-            Dim iFighter1, iFighter2 As IntegratedFighterData
-            Dim bValid, bFischerrandom1, bFischerrandom2 As Boolean
+            Dim ifdFighter1, ifdFighter2 As IntegratedFighterData
+            Dim bValid, bRandom1, bRandom2 As Boolean
             ' The KeyPress filter allows only digits, but an empty box makes this throw. The Catch
             ' shows the message and no fight is added.
             Dim iRankSpan As Integer = Convert.ToInt32(txtRandomSpan.Text)
@@ -120,11 +120,11 @@ Public Class frmEvent
             muTemp = New MatchUp
 
             'Initialize the variables...
-            iFighter1 = CType(lvFighter1.SelectedItems(0).Tag, IntegratedFighterData)
-            iFighter2 = CType(lvFighter2.SelectedItems(0).Tag, IntegratedFighterData)
+            ifdFighter1 = CType(lvFighter1.SelectedItems(0).Tag, IntegratedFighterData)
+            ifdFighter2 = CType(lvFighter2.SelectedItems(0).Tag, IntegratedFighterData)
             bValid = True
-            bFischerrandom1 = iFighter1.Name.ToLower.Equals("random fighter")
-            bFischerrandom2 = iFighter2.Name.ToLower.Equals("random fighter")
+            bRandom1 = ifdFighter1.Name.ToLower.Equals("random fighter")
+            bRandom2 = ifdFighter2.Name.ToLower.Equals("random fighter")
 
             Dim strCurCard As String = ""
             Dim i As Integer
@@ -139,18 +139,18 @@ Public Class frmEvent
             ' champions and anyone already on the card. Fighter one is then a real fighter, so the
             ' ElseIf below draws fighter two from ranks near him. These loops keep drawing until a
             ' pick passes, so the list needs at least one eligible entry.
-            If iFighter1.Name.ToLower.Equals("random fighter") AndAlso _
-                iFighter2.Name.ToLower.Equals("random fighter") Then
+            If ifdFighter1.Name.ToLower.Equals("random fighter") AndAlso _
+                ifdFighter2.Name.ToLower.Equals("random fighter") Then
                 Do
                     bValid = True
                     lvFighter1.Items(GetRandomNumber(lvFighter1.Items.Count - 1, 0)).Selected = True
-                    iFighter1 = CType(lvFighter1.SelectedItems(0).Tag, IntegratedFighterData)
-                    If iFighter1.Title.Trim.Length > 0 Then
+                    ifdFighter1 = CType(lvFighter1.SelectedItems(0).Tag, IntegratedFighterData)
+                    If ifdFighter1.Title.Trim.Length > 0 Then
                         'Can't pick a champion...
                         bValid = False
                     End If
 
-                    If strCurCard.IndexOf(iFighter1.Name) > -1 Then
+                    If strCurCard.IndexOf(ifdFighter1.Name) > -1 Then
                         'No dupes on the card..
                         bValid = False
                     End If
@@ -163,24 +163,24 @@ Public Class frmEvent
                 Loop While bValid = False
             End If
 
-            If iFighter1.Name.ToLower.Equals("random fighter") Then
+            If ifdFighter1.Name.ToLower.Equals("random fighter") Then
                 Do
                     bValid = True
                     ' The draw is centred on the other side's selected rank and kept within rows 1
                     ' to Items.Count - 1; see GetRandomFighterIndex.
                     lvFighter1.Items(GetRandomFighterIndex(lvFighter2.SelectedIndices(0), lvFighter1.Items.Count - 1, iRankSpan)).Selected = True
-                    iFighter1 = CType(lvFighter1.SelectedItems(0).Tag, IntegratedFighterData)
+                    ifdFighter1 = CType(lvFighter1.SelectedItems(0).Tag, IntegratedFighterData)
                     ' Both lists can hold the same weight class, so the opponent himself can be
                     ' drawn.
-                    If iFighter1.Name.Equals(iFighter2.Name) Then
+                    If ifdFighter1.Name.Equals(ifdFighter2.Name) Then
                         bValid = False
                     End If
-                    If iFighter1.Title.Trim.Length > 0 Then
+                    If ifdFighter1.Title.Trim.Length > 0 Then
                         'Can't pick a champion...
                         bValid = False
                     End If
 
-                    If strCurCard.IndexOf(iFighter1.Name) > -1 Then
+                    If strCurCard.IndexOf(ifdFighter1.Name) > -1 Then
                         'No dupes on the card..
                         bValid = False
                     End If
@@ -191,20 +191,20 @@ Public Class frmEvent
                     End If
 
                 Loop While bValid = False
-            ElseIf iFighter2.Name.ToLower.Equals("random fighter") Then
+            ElseIf ifdFighter2.Name.ToLower.Equals("random fighter") Then
                 Do
                     bValid = True
                     lvFighter2.Items(GetRandomFighterIndex(lvFighter1.SelectedIndices(0), lvFighter2.Items.Count - 1, iRankSpan)).Selected = True
-                    iFighter2 = CType(lvFighter2.SelectedItems(0).Tag, IntegratedFighterData)
-                    If iFighter1.Name.Equals(iFighter2.Name) Then
+                    ifdFighter2 = CType(lvFighter2.SelectedItems(0).Tag, IntegratedFighterData)
+                    If ifdFighter1.Name.Equals(ifdFighter2.Name) Then
                         bValid = False
                     End If
-                    If iFighter2.Title.Trim.Length > 0 Then
+                    If ifdFighter2.Title.Trim.Length > 0 Then
                         'Can't pick a champion...
                         bValid = False
                     End If
 
-                    If strCurCard.IndexOf(iFighter2.Name) > -1 Then
+                    If strCurCard.IndexOf(ifdFighter2.Name) > -1 Then
                         'dupe on the card
                         bValid = False
                     End If
@@ -221,14 +221,14 @@ Public Class frmEvent
             If chkTitleFight.Checked Then
                 ' A title fight needs at least one side to hold a title. Otherwise the box is
                 ' cleared and the fight goes on the card as a normal fight.
-                If (iFighter1.Title.Trim.Length = 0) AndAlso (iFighter2.Title.Trim.Length = 0) Then
+                If (ifdFighter1.Title.Trim.Length = 0) AndAlso (ifdFighter2.Title.Trim.Length = 0) Then
                     chkTitleFight.Checked = False
                 End If
             End If
             'Setup the matchup properties properly for inclusion in the card
             With muTemp
-                .FighterOne = iFighter1
-                .FighterTwo = iFighter2
+                .FighterOne = ifdFighter1
+                .FighterTwo = ifdFighter2
                 .NumberOfRounds = Convert.ToInt32(txtNumRounds.Text)
                 .TitleFight = chkTitleFight.Checked
                 If cboWtClass1.Text = cboWtClass2.Text Then
@@ -261,10 +261,10 @@ Public Class frmEvent
             lstCard.Items.Add(sbCard.ToString)
             ' Putting the selection back on the placeholder row lets the next Add Fight draw a
             ' random fighter again.
-            If bFischerrandom1 Then
+            If bRandom1 Then
                 lvFighter1.Items(0).Selected = True
             End If
-            If bFischerrandom2 Then
+            If bRandom2 Then
                 lvFighter2.Items(0).Selected = True
             End If
         Catch oEx As Exception
@@ -1777,8 +1777,8 @@ Public Class frmEvent
                 Dim maxUpper As Integer = .Replace.Count - 1
                 ' CInt rounds, so the first and last names are about half as likely as the others;
                 ' with three names, index 1 comes up about half the time.
-                Dim rprate As Integer = CInt(maxUpper * Rnd())
-                strRetVal = CStr(.Replace(rprate))
+                Dim intRefIndex As Integer = CInt(maxUpper * Rnd())
+                strRetVal = CStr(.Replace(intRefIndex))
             End With
             Return strRetVal
         End Function
@@ -2097,9 +2097,9 @@ Public Class frmEvent
             Dim ifdWinner, ifdLoser As IntegratedFighterData
             Dim muTemp, muMatch As MatchUp
             Dim htFighterTOT As Hashtable
-            Dim i, iDivTester As Integer
-            Dim istr As Integer
-            Dim intVBCount As Integer
+            Dim i, intStep As Integer
+            Dim intFightCount As Integer
+            Dim intFight As Integer
             Dim strTemp As String = "ROUND 1 STARTS"
 
             'Load the EventInfo...
@@ -2119,27 +2119,27 @@ Public Class frmEvent
             ' and one fight in each later element. That is why the loop starts at 1 and puts the
             ' marker back on each piece.
             alTemp = System.Text.RegularExpressions.Regex.Split(strFullEvent.Trim(System.Convert.ToChar(".")), strTemp)
-            istr = alTemp.Length - 1
+            intFightCount = alTemp.Length - 1
             RaiseEvent Progress("", 5)
             ' review.txt can hold one fight more than the card. The extra one is the first, so it
             ' is cut off and the text is split again.
-            If istr > malCard.Count Then
+            If intFightCount > malCard.Count Then
                 strFullEvent = ParseOffFirstFightResult(strFullEvent)
                 alTemp = System.Text.RegularExpressions.Regex.Split(strFullEvent.Trim(System.Convert.ToChar(".")), strTemp)
-                istr = alTemp.Length - 1
+                intFightCount = alTemp.Length - 1
             End If
             htFighterTOT = BuildFighterTaleOfTapeMap()
             RaiseEvent Progress("", 20)
 
             ' Fights share the 80 points left after the 20 already reported, using integer
             ' division: 3 fights step 26 each and end at 98 before the final 100. A review with no
-            ' fights makes istr 0, and this division throws.
-            iDivTester = 80 \ istr
+            ' fights makes intFightCount 0, and this division throws.
+            intStep = 80 \ intFightCount
             i = 20
-            For intVBCount = 1 To istr
-                If alTemp(intVBCount).Length > 0 Then
+            For intFight = 1 To intFightCount
+                If alTemp(intFight).Length > 0 Then
                     'need to find this match-up in the card...
-                    er = FormatUFCResults(strTemp & alTemp(intVBCount), True)
+                    er = FormatUFCResults(strTemp & alTemp(intFight), True)
                     'assign Fighter1 and Fighter2 in er a random order
                     Randomize()
                     ' Rnd is in [0,1) and CInt rounds, so this gives 0 for values up to 0.5 and 1
@@ -2221,7 +2221,7 @@ Public Class frmEvent
                     er.ResultsText &= strEventInfo
                     er.Save(sbTemp.ToString)
                 End If
-                i += iDivTester
+                i += intStep
                 RaiseEvent Progress("", i)
             Next
             RaiseEvent Progress("...complete", 100)

@@ -475,7 +475,7 @@ Partial Public Class frmFighter
 
 		Dim strNew As String
 		Dim strDate As String
-		Dim fd As LeagueInfo
+		Dim li As LeagueInfo
 		Dim strFightHistory() As String
 		Dim strFields() As String
 		Dim strData() As String
@@ -500,8 +500,8 @@ Partial Public Class frmFighter
 				If strDate.Length = 0 Then
 					' With no text in that column, the prefill is built from the league age. For
 					' example, "Year 2 Day 14" becomes "Y2Day14 - ".
-					fd = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
-					strDate = fd.LeagueAge.Replace("Year ", "Y")
+					li = LoadLeagueInfo(gAppSettings.DataDirPath & "league.info")
+					strDate = li.LeagueAge.Replace("Year ", "Y")
 					strDate = strDate.Replace(" ", "")
 					strDate = strDate & " - "
 				End If

@@ -190,7 +190,7 @@ Partial Public Class frmFighter
         If mFormMode = FormMode.Creating AndAlso Not bPauseCalc Then
             ' The budget starts at the league floor and loses the value of every NumericUpDown
             ' inside pnlStats, whatever that control stands for.
-            TotalPts = bLI.StatFloor
+            TotalPts = mLI.StatFloor
 
             For Each c As Control In pnlStats.Controls
                 If TypeOf (c) Is NumericUpDown Then
@@ -306,7 +306,7 @@ Partial Public Class frmFighter
         With fi
             .Aggressiveness = nudAggressiveness.Value
             .AutoTrain = False
-            .BasePurse = bLI.Financial.StartPurse
+            .BasePurse = mLI.Financial.StartPurse
             .Clinching = nudClinching.Value
             .Conditioning = nudConditioning.Value
             .CurrentCash = 0
@@ -331,7 +331,7 @@ Partial Public Class frmFighter
             .Speed = nudSpeed.Value
             .Sprawl = nudSprawl.Value
             .StarPoints = 1
-            .StatCap = bLI.Tier3Cieling
+            .StatCap = mLI.Tier3Cieling
             .Strength = nudStrength.Value
             .Submissions = nudSubs.Value
             .TakeDowns = nudTakedowns.Value

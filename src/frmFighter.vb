@@ -47,7 +47,7 @@ Partial Class frmFighter
     ''' <summary>
     ''' Set once in the constructor and kept for the life of the form.
     ''' </summary>
-    Private bLI As Globals.LeagueInfo
+    Private mLI As Globals.LeagueInfo
     ''' <summary>
     ''' Starts True, so from construction onward anything that checks this flag treats calculation
     ''' as paused until it is explicitly set to False.
@@ -67,12 +67,12 @@ Partial Class frmFighter
 
     ''' <summary>
     ''' League info is stored before InitializeComponent because WithEvents handlers can run while
-    ''' the designer code sets control values. Any such handler reading bLI would otherwise find it
+    ''' the designer code sets control values. Any such handler reading mLI would otherwise find it
     ''' Nothing, so keep this assignment first.
     ''' </summary>
     Public Sub New(ByVal LI As Globals.LeagueInfo)
         MyBase.New()
-        bLI = LI
+        mLI = LI
         InitializeComponent()
     End Sub
 

@@ -741,14 +741,14 @@ Public Class frmLeagueManager
         End If
         lvMain.Items.Clear()
         Dim files() As String = System.IO.Directory.GetFiles(basePath, "*.frf")
-        Dim ifd As Integer = files.GetUpperBound(0)
+        Dim intLast As Integer = files.GetUpperBound(0)
 
         'load files here, pass to FinalResults, use respective Summary sections
         Dim f As String
         Dim key As String
         Dim fi As Globals.FinalResults
         Dim lvi As ListViewItem
-        For i As Integer = 0 To ifd
+        For i As Integer = 0 To intLast
             f = files(i)
             key = f.Substring(f.LastIndexOf("\") + 1).Replace(".frf", "")
             fi = FinalResults.Load(f)
