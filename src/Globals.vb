@@ -19,7 +19,7 @@ Public Class Globals
   ''' builds a path from it.
   ''' </summary>
   Friend Shared gAppSettings As AppSettings
-  Friend Shared gcLF As Char = Convert.ToChar(10)
+  Friend Shared gcLF As Char = ControlChars.Lf
   Friend Shared gcCaret As Char = Convert.ToChar("^")
   ''' <summary>
   ''' The base names match what GetWtClassInitialsFromName returns, and GetAvgs and
