@@ -590,6 +590,24 @@ Public Class Globals
   End Function
 
   ''' <summary>
+  ''' The fighter's record for the tier his current StatTotal falls in.
+  ''' </summary>
+  Public Shared Function GetTierRecord(ByVal IFD As Globals.IntegratedFighterData, _
+                                       ByVal li As Globals.LeagueInfo) As Globals.TierRecord
+    Select Case GetTierFromStatTotal(IFD.StatTotal, li)
+      Case TierLevel.Newcomer
+        Return IFD.T1Record
+
+      Case TierLevel.Veteran
+        Return IFD.T2Record
+
+      Case Else
+        Return IFD.T3Record
+
+    End Select
+  End Function
+
+  ''' <summary>
   ''' A above 9, C below 6, B from 6 to 9 inclusive; 9.0 grades B and 9.1 grades A.
   ''' </summary>
   Public Shared Function GradeFromStat(ByVal Stat As Double) As String
@@ -863,7 +881,6 @@ Public Class Globals
       End If
 
       Dim intResults As Integer
-      Dim xTierRec As Globals.TierRecord, yTierRec As Globals.TierRecord
       Dim ObjLeagueInfo As Globals.LeagueInfo
 
       ' league.info is read from disk on every comparison, so a single sort reads it many times.
@@ -872,31 +889,7 @@ Public Class Globals
       ' Each fighter's record is the one for the tier his own StatTotal falls in. Lists from
       ' GetFighterListTieredUnsorted hold a single tier each, so both fighters share the tier
       ' there.
-      Select Case Globals.GetTierFromStatTotal(ifdX.StatTotal, ObjLeagueInfo)
-        Case Globals.TierLevel.Newcomer
-          xTierRec = ifdX.T1Record
-
-        Case Globals.TierLevel.Veteran
-          xTierRec = ifdX.T2Record
-
-        Case Globals.TierLevel.Elite
-          xTierRec = ifdX.T3Record
-
-      End Select
-
-      Select Case Globals.GetTierFromStatTotal(ifdY.StatTotal, ObjLeagueInfo)
-        Case Globals.TierLevel.Newcomer
-          yTierRec = ifdY.T1Record
-
-        Case Globals.TierLevel.Veteran
-          yTierRec = ifdY.T2Record
-
-        Case Globals.TierLevel.Elite
-          yTierRec = ifdY.T3Record
-
-      End Select
-
-      intResults = DoComparison(xTierRec, yTierRec)
+      intResults = DoComparison(GetTierRecord(ifdX, ObjLeagueInfo), GetTierRecord(ifdY, ObjLeagueInfo))
 
       If intResults = 0 Then
         ' Equal records rank the higher StatTotal first. Equal totals compare as 0.

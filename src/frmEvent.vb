@@ -2487,17 +2487,9 @@ Public Class frmEvent
 
             'make changes to the IFD as appropriate...
             With ifdUpdate
-                Dim trWhich As TierRecord
                 ' The record goes to the tier that the fighter's current stat total falls in, not
                 ' the tier he was listed under.
-                Select Case GetTierFromStatTotal(ifdUpdate.StatTotal, mLI)
-                    Case TierLevel.Elite
-                        trWhich = .T3Record
-                    Case TierLevel.Newcomer
-                        trWhich = .T1Record
-                    Case TierLevel.Veteran
-                        trWhich = .T2Record
-                End Select
+                Dim trWhich As TierRecord = GetTierRecord(ifdUpdate, mLI)
 
                 If Not FightResult.WasADraw Then
                     If Winner Then
