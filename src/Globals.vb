@@ -786,9 +786,9 @@ Public Class Globals
       ' an earlier entry's name selects that earlier entry. StartsWith is a method call, so
       ' Option Compare Text does not affect it.
       If strFilesData(intY).StartsWith(FighterName) Then
-        ' The trailing caret is included so that removing the entry also removes its separator
-        ' and leaves no empty segment.
-        strRemove = strFilesData(intY) & gcCaret
+        ' The caret before the entry is included so that removing the entry also removes its
+        ' separator and leaves no empty segment, the last entry included.
+        strRemove = gcCaret & strFilesData(intY)
         ' Inside an entry the file name follows "___" and ends with ".txt", the same layout
         ' ParseClassFileForFighterData reads. intLoc skips the three underscores and x lands
         ' just past ".txt".

@@ -178,25 +178,29 @@ Public Class FighterTests
         Using tr As New TestRoot(True)
             tr.ActivateNewLeague(TestRoot.DefaultSpecs("Retire"))
             Dim ifd As IntegratedFighterData = CType(GetFighterListAllUnsorted("MWS.txt")(10), IntegratedFighterData)
+            Dim ifdLast As IntegratedFighterData = CType(GetFighterListAllUnsorted("MWS.txt")(74), IntegratedFighterData)
             Using f As New frmLeagueManager
                 f.Show()
                 f.trvFighterMgmt.SelectedNode = f.trvFighterMgmt.Nodes(0).Nodes(2)
-                For Each lvi As ListViewItem In f.lvMain.Items
-                    lvi.Selected = CStr(lvi.Tag) = ifd.FighterDataFile
+                For Each ifdRetire As IntegratedFighterData In New IntegratedFighterData() {ifd, ifdLast}
+                    For Each lvi As ListViewItem In f.lvMain.Items
+                        lvi.Selected = CStr(lvi.Tag) = ifdRetire.FighterDataFile
+                    Next
+                    f.ActiveControl = f.lvMain
+                    Using da As New DialogAnswers(DialogAnswers.Press("Yes"))
+                        CallPrivate(f, "tbTool_ButtonClick", f.tbTool, New ToolBarButtonClickEventArgs(f.tbbDelete))
+                    End Using
                 Next
-                f.ActiveControl = f.lvMain
-                Using da As New DialogAnswers(DialogAnswers.Press("Yes"))
-                    CallPrivate(f, "tbTool_ButtonClick", f.tbTool, New ToolBarButtonClickEventArgs(f.tbbDelete))
-                End Using
-                Assert.Equal(74, f.lvMain.Items.Count)
+                Assert.Equal(73, f.lvMain.Items.Count)
                 f.Close()
             End Using
             Assert.True(File.Exists(gAppSettings.FighterDirPath & "RETIRED\" & ifd.FighterDataFile & ".txt"))
             Assert.True(File.Exists(gAppSettings.FighterDirPath & "RETIRED\" & ifd.FighterDataFile & ".ifd"))
             Assert.False(File.Exists(gAppSettings.FighterDirPath & ifd.FighterDataFile & ".ifd"))
             Dim strClass As String = File.ReadAllText(gAppSettings.FighterDirPath & "MWS.txt")
-            Assert.StartsWith("mwfighters=74........", strClass)
+            Assert.StartsWith("mwfighters=73........", strClass)
             Assert.DoesNotContain("___" & ifd.FighterDataFile & ".txt", strClass)
+            Assert.DoesNotContain("___" & ifdLast.FighterDataFile & ".txt", strClass)
         End Using
     End Sub
 
